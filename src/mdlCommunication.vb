@@ -1,0 +1,1260 @@
+Imports System.Threading
+
+Module mdlCommunication
+
+    Private t As New clsPacket
+    Private DEV As New clsDevice
+    Friend oldCommunicationSupport As Boolean = False
+
+
+    Private ActiveThreads() As Thread
+    Private ActiveThreadsState() As Integer
+
+    Private chkResp As Integer
+    Private grString As String
+    Private grType As Short
+    Friend netStream As Net.Sockets.NetworkStream
+    Private retriesForEthernet As Integer
+    Private fPath As String
+    Private flString As String
+
+    Private Function calcTypecd(ByVal str As String) As String
+        calcTypecd = str.Chars(str.Length - 2)
+    End Function
+
+
+    Public Sub comm(ByVal DEV1 As clsDevice)
+        DEV = DEV1
+    End Sub
+
+
+    Private Sub commDev(ByVal type As Short, ByVal MsgNo As Integer, ByVal ComScen As String, ByVal tempGr As clsGraphic, Optional ByVal memoryType As Char = "C"c, Optional ByVal actPriority As Short = 255, Optional ByVal actTime As Integer = 0, Optional ByVal actCRC As Integer = 65535)
+        Dim str As String
+        Dim tmpChar As Char
+        Dim pfix As String
+        Dim data() As Byte
+        Dim rcvBuf() As Byte = New Byte(4096) {}
+
+        Dim strNT As String
+        Dim strFrame As String
+        Dim memT As Char
+        Dim q As String
+        Dim [tO] As Integer
+        Dim i As Integer
+        Dim strFrame1 As String
+        Dim egr As Integer
+        Dim QstrFrame, Q1strFrame, Q2strFrame As String
+        Dim Q3strFrame As String
+        Dim fsize As Short
+        Dim tmpPkt As String
+        Dim tmpTxtArr() As String
+        Dim j1 As Long
+        Dim cnt As Short
+        Dim rNum As Integer
+        Dim hexNum As String
+        Dim tmp As String
+        Dim j As Long
+        Dim pksize As Short
+        Dim tmpStrArr() As String
+        Dim j2 As Long
+        Dim tmp1 As String
+        Dim serBytes As Integer
+        Dim grData() As Byte
+        Dim serpacks As Short
+        Dim s1 As Short
+        Dim transmitOk As Boolean
+
+        Dim retries As Short
+        Dim readReady As Boolean
+
+        Try
+
+            'Ενεργοποίηση τερματικού επικοινωνίας (port-modem-telephone)
+            Select Case type
+
+                Case 1
+                    pfix = "CommPort"
+
+                Case 2
+
+                Case 3
+                    pfix = "Ethernet"
+            End Select
+
+            'U&A, UtD, DfD, SP, DGfD
+            If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "DfD" Or ComScen = "SP" Or ComScen = "DGfD" Or ComScen = "UGtD" Or ComScen = "RfD" Or ComScen = "UFtD" Then
+                Select Case type
+
+                    Case 1
+                        'Σύνδεση με το port
+                        DEV.connectDevice()
+
+                    Case 2
+
+                    Case 3
+                        'Σύνδεση σε Socket
+                        myClient = New Net.Sockets.TcpClient
+                        'IPTimeout
+                        Try
+                            myClient.ReceiveTimeout = CType(DEV.IPTimeout, Integer)
+                        Catch ex As Exception
+                            DEV.IPTimeout = 2000
+                            myClient.ReceiveTimeout = 2000
+                        End Try
+                        myClient.Connect(DEV.IPAddress, CType(DEV.IPPortNumber, Integer))
+                        netStream = myClient.GetStream
+
+                End Select
+
+                System.Windows.Forms.Application.DoEvents()
+                Thread.Sleep(50)
+
+            End If
+
+
+            'U&A(1), UtD(2), RfD(3), UFtD(4)
+            If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Or ComScen = "RfD" Then
+                'Δημιουργία frame για upload (Sending to Device)(S) 
+                strFrame = New String("")
+
+                Select Case type
+
+                    Case 1
+                        If ComScen = "UGtD" Then
+                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 7)
+                        ElseIf ComScen = "RfD" Then
+                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 8)
+                        Else
+                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 6)
+                        End If
+                        m_CommPort.Write(strFrame)
+                        Thread.Sleep(100)
+
+                    Case 2
+
+                    Case 3
+                        If ComScen = "UGtD" Then
+                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 7)
+                        ElseIf ComScen = "RfD" Then
+                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 8)
+                        Else
+                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 6)
+                        End If
+                        data = StringToByteArray(strFrame)
+                        myClient.GetStream.Write(data, 0, data.Length)
+                        Thread.Sleep(100)
+
+                End Select
+                Thread.Sleep(50)
+            End If
+
+
+            'Δημιουργία frame για vote
+            If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Then
+                QstrFrame = New String("")
+
+                Select Case type
+
+                    Case 1
+                        If ComScen = "UGtD" Then
+                            QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "s", MsgNo)
+                        Else
+                            QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "S", MsgNo)
+                        End If
+                        m_CommPort.Write(QstrFrame)
+                        'block_poll directly follows send message
+                        Thread.Sleep(100)
+                        GoTo Q1
+
+                    Case 2
+                        GoTo Q1
+
+                    Case 3
+                        'Δημιουργία frame για Ethernet
+                        If ComScen = "UGtD" Then
+                            QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "s", MsgNo)
+                        Else
+                            QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "S", MsgNo)
+                        End If
+                        retriesForEthernet = 2
+
+                    Case Else
+                        GoTo Q1
+                End Select
+
+Q0:
+                'Αποστολή frame στο Socket
+                data = StringToByteArray(QstrFrame)
+                myClient.GetStream.Write(data, 0, data.Length)
+                Thread.Sleep(QstrFrame.Length * 2)
+Q1:
+                Select Case type
+
+                    Case 1
+                        'Ανάγνωση απο COM1
+                        [tO] = CType(DEV.Timeout, Integer)
+                        tmpSTR = "" 'Καθάρισε τον buffer
+
+                        Do
+
+                            Try
+                                m_CommPort.Read(1)
+                            Catch ex As Exception
+                            End Try
+
+                            tmpChar = Chr(m_CommPort.InputStream(0))
+                            If tmpChar = "" Or tmpChar = Nothing Then
+                                [tO] = [tO] - 100
+                                Thread.Sleep(100)
+                                If [tO] < 0 Then
+                                    MsgBox("Timeout error")
+                                    Throw New Exception("Timeout error")
+                                End If
+                            ElseIf tmpChar = Chr(4) Then
+                                Exit Do
+                            Else
+                                tmpSTR = tmpSTR + tmpChar
+                            End If
+
+                        Loop
+
+                    Case 2
+
+                    Case 3
+                        '(Get vote) Λήψη frame απο Ethernet
+                        egr = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
+                        Array.Clear(rcvBuf, 0, rcvBuf.Length)
+
+                        Do
+
+                            Thread.Sleep(100)
+                            egr -= 100
+                            If myClient.GetStream.DataAvailable Then
+                                Thread.Sleep(100)
+                                myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
+                                For i = 0 To rcvBuf.Length - 1
+                                    If rcvBuf(i) > 0 Then
+                                        tmpChar = Chr(rcvBuf(i))
+                                        str += tmpChar
+                                    End If
+                                Next
+                                tmpSTR = str
+                                Exit Do
+                            Else
+                                'Check for timeout
+                                If egr < 0 Then
+                                    If retriesForEthernet > 0 Then
+                                        retriesForEthernet -= 1
+                                        Array.Clear(rcvBuf, 0, rcvBuf.Length)
+                                        GoTo Q0
+                                    Else
+                                        MsgBox("Timeout error")
+                                        Exit Do
+                                    End If
+                                End If
+                            End If
+                        Loop
+
+                End Select
+
+                'Έλεγχος για αλλαγή σε MODIFYING(2) περνώντας το vote response
+
+                If ComScen = "UGtD" Then
+                    chkResp = CType(tmpSTR, String).IndexOf("Ss" & CType(memoryType, String) & "0" & Hex(MsgNo) & "2")
+                    If chkResp < 0 Then
+                        chkResp = CType(tmpSTR, String).IndexOf("Ss" & memoryType & Hex(MsgNo) & "2")
+                    End If
+                Else
+                    If ComScen = "RfD" Then
+                        chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & "0" & Hex(MsgNo) & "2")
+                        If chkResp < 0 Then
+                            chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & Hex(MsgNo) & "2")
+                        End If
+                    Else
+                        Try
+                            chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & "0" & Hex(MsgNo) & "2")
+                            If chkResp < 0 Then
+                                chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & Hex(MsgNo) & "2")
+                            End If
+                        Catch ex As Exception
+                            MsgBox("Unknown Error. Please try again!", MsgBoxStyle.Exclamation)
+                        End Try
+                    End If
+                End If
+
+            End If
+
+            If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Then
+
+                'Έλεγχος αλλαγής σε MODIFYING(2)
+                If chkResp < 0 Then
+                    MsgBox("An error in transmision occured. Cannot transmit message. Please try again." + Chr(13) + Chr(13) + "[Status did not change to MODIFYING(2). Device Respond: " + tmpSTR.Replace(Chr(0), "") + "]", MsgBoxStyle.Critical, "Error Code:C0031x0")
+                    If type = 1 Then
+                        m_CommPort.Close()
+                    End If
+                    If type = 3 Then
+                        myClient.Close()
+                        netStream.Close()
+                    End If
+                    Throw New Exception("Status did not change to MODIFYING")
+                End If
+                str = ""
+
+            End If
+
+
+            'UfT - Propagate from Master to Slave 
+            If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Or ComScen = "UFtD" Then
+                'Δημιουργία frame για update
+                strNT = New String("")
+                strFrame = New String("")
+                If ComScen = "UGtD" Then
+                    strNT = grString
+                Else
+
+                    If ComScen = "UFtD" Then
+                        'FileUpload
+
+                    End If
+                End If
+
+                strFrame1 = New String(Chr(1) & "Z" & convHex(DEV.Address, 2) & Chr(2) & "SP" & Chr(4))
+                QstrFrame = New String(Chr(1) & "Z" & convHex(DEV.Address, 2) & Chr(2) & "GP" & Chr(4))
+                Select Case type
+                    Case 1
+                        If ComScen = "UGtD" Then
+                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "G", actPriority, actTime, actCRC, grType)
+                            m_CommPort.Write(strFrame)
+                            Thread.Sleep(strFrame.Length * 2)
+                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(strNT, String), MsgNo, "G"c, memoryType, "")
+                            tempGr.grph_Data = strFrame
+                        ElseIf ComScen = "UFtD" Then
+                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), flString, MsgNo, "N"c, memoryType, fPath)
+                        Else
+                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(strNT, String), MsgNo, "T"c, memoryType, "")
+                        End If
+
+                        If ComScen = "UFtD" Or ComScen = "UGtD" Then
+                            fsize = 2 'Serial Packet Number
+                            'Αποστολή του S/P=1 για reset
+                            DEV.writeToDevice(strFrame1)
+                            retries = 5
+                            Do While (strFrame.Length() > 0)
+                                'Send file
+                                tmpPkt = New String("")
+                                'Αποστολή ενός Serial Packet και έλεγχος αν περνάει απο τον device
+                                tmpPkt = strFrame.Substring(0, strFrame.IndexOf(Chr(4)) + 1)
+
+                                Do
+                                    tmp = DEV.readFromDevice(tmpPkt & QstrFrame, 500)
+
+                                    If tmp.IndexOf("SP" & DEV.convHex(Hex(fsize), 4)) >= 0 Then
+                                        'Εξέτασε αν η απάντηση του device περιέχει την αντίστοιχη απαιτούμενη απάντηση
+                                        fsize += 2
+                                        retries = 5
+                                        Exit Do
+                                    End If
+
+                                    'ReTransmit file
+                                    DEV.writeToDevice(strFrame1)
+                                    fsize = 2 'Serial Packet Number
+                                    If retries = 0 Then
+                                        Throw New Exception("Could not upload file!")
+                                    End If
+                                    retries -= 1
+                                Loop
+
+                                strFrame = strFrame.Remove(0, strFrame.IndexOf(Chr(4)) + 1)
+                            Loop
+
+                        End If
+                        Thread.Sleep(200)
+
+                    Case 2
+
+                    Case 3
+                        'Δημιουργία frame για Ethernet
+                        If ComScen = "UGtD" Then
+                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "G", actPriority, actTime, actCRC, grType)
+                            data = StringToByteArray(strFrame)
+                            myClient.GetStream.Write(data, 0, data.Length)
+                            Thread.Sleep(strFrame.Length * 2)
+                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(strNT, String), MsgNo, "G"c, memoryType, "")
+                            tempGr.grph_Data = strFrame
+                        Else
+                            If ComScen = "UFtD" Then
+                                strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(flString, String), MsgNo, "N"c, memoryType, fPath)
+                            Else
+                                strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(strNT, String), MsgNo, "T"c, memoryType, "")
+                            End If
+                        End If
+
+                        If ComScen = "UFtD" Then
+                            serpacks = 2 'Serial Packet Number
+                            'Αποστολή του S/P=1 για reset
+                            DEV.writeToDevice(strFrame1)
+                            s1 = 5
+                            While (strFrame.Length() > 0)
+                                'Send file
+                                tmp = New String("")
+                                'Αποστολή ενός Serial Packet και έλεγχος αν περνάει απο τον device
+                                tmp = strFrame.Substring(0, strFrame.IndexOf(Chr(4)) + 1)
+
+                                Do
+
+                                    tmp1 = DEV.readFromDevice(tmp & QstrFrame, 100)
+
+                                    If tmp1.IndexOf("SP" & DEV.convHex(Hex(serpacks), 4)) >= 0 Then
+                                        'Εξέτασε αν η απάντηση του device περιέχει την αντίστοιχη απαιτούμενη απάντηση
+                                        serpacks += 2
+                                        s1 = 5
+                                        Exit Do
+                                    Else
+
+                                        If s1 = 0 Then
+                                            Throw New Exception("Could not upload file!")
+                                        End If
+                                        Thread.Sleep(100)
+                                        s1 -= 1
+
+                                    End If
+
+                                Loop
+
+                                strFrame = strFrame.Remove(0, strFrame.IndexOf(Chr(4)) + 1)
+                            End While
+
+                        Else
+                            data = StringToByteArray(strFrame)
+                            myClient.GetStream.Write(data, 0, data.Length)
+                        End If
+
+                        Thread.Sleep(400)
+
+                End Select
+                System.Windows.Forms.Application.DoEvents()
+                Thread.Sleep(50)
+            End If
+
+            'Φόρτωση απο το Device
+            'Μόνο για - DfD, DGfD -
+            If ComScen = "DfD" Or ComScen = "DGfD" Then
+                readReady = False
+                Select Case type
+
+                    Case 1
+                        Select Case ComScen
+                            Case "DfD"
+                                System.Windows.Forms.Application.DoEvents()
+                                QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "C", MsgNo)
+                                m_CommPort.Write(QstrFrame)
+                                Thread.Sleep(100)
+
+                                'Ανάγνωση απο COM1
+                                retries = 4
+                                [tO] = CType(DEV.Timeout, Integer)
+                                tmpSTR = "" 'Καθάρισε τον buffer
+
+                                Do
+
+                                    Try
+                                        m_CommPort.Read(1)
+                                    Catch ex As Exception
+                                    End Try
+
+                                    tmpChar = Chr(m_CommPort.InputStream(0))
+                                    [tO] = [tO] - 100
+                                    If tmpChar = "" Or tmpChar = Nothing Then
+                                        If [tO] < 0 Then
+                                            MsgBox("Timeout error")
+                                            Throw New Exception("Timeout error")
+                                        End If
+                                    ElseIf tmpChar = Chr(4) Then
+                                        Exit Do
+                                    Else
+
+                                        If m_CommPort.InputStream(0) > 0 And m_CommPort.InputStream(0) <= 255 Then
+                                            tmpSTR = tmpSTR + tmpChar
+                                        End If
+
+                                    End If
+                                Loop
+
+                                If tmpChar = Chr(4) Then tmpSTR = tmpSTR & tmpChar
+
+                                frmMain.readData = tmpSTR
+
+                                'λήψη των περιεχομένων και προσθήκη στον readData
+                                Q3strFrame = t.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "T"c, memoryType)
+                                m_CommPort.Write(Q3strFrame)
+                                Thread.Sleep(100)
+
+                                'Ανάγνωση απο COM1
+                                [tO] = CType(DEV.Timeout, Integer)
+                                tmpSTR = "" 'Καθάρισε τον buffer
+                                tmpTxtArr = New String(65535) {}
+                                j1 = 0
+
+                                Do
+
+                                    Try
+                                        m_CommPort.Read(1)
+                                    Catch ex As Exception
+                                    End Try
+
+                                    tmpChar = Chr(m_CommPort.InputStream(0))
+
+                                    [tO] = [tO] - 100
+                                    If tmpChar = "" Then
+                                        If [tO] < 0 Then
+                                            MsgBox("Timeout error")
+                                            Throw New Exception("Timeout error")
+                                        Else
+                                            Thread.Sleep(100)
+                                        End If
+                                    Else
+
+                                        Try
+                                            hexNum = convHex(Hex(MsgNo), 2)
+                                            tmp = "WTC" & hexNum & "0000"
+                                            i = CType(CType(tmpSTR, String).IndexOf(CType(tmp, String)), Integer)
+                                            If i < 0 Then
+                                                tmp = "WTC" & hexNum & "FFFF"
+                                                i = CType(tmpSTR, String).IndexOf(tmp)
+                                            End If
+                                        Catch Ex2 As Exception
+                                            i = -1
+                                        End Try
+
+                                        If tmpChar = Chr(4) And i > 0 Then
+                                            tmpSTR = tmpSTR + tmpChar
+                                            tmpTxtArr(j1) = tmpSTR
+                                            Exit Do
+                                        ElseIf m_CommPort.InputStream(0) > 0 And m_CommPort.InputStream(0) <= 255 Then
+                                            tmpSTR = tmpSTR + tmpChar
+                                            If tmpChar = Chr(4) Then
+                                                tmpTxtArr(j1) = tmpSTR
+                                                j1 += 1
+                                                tmpSTR = New String("")
+                                            End If
+
+                                        End If
+                                        [tO] = CType(DEV.Timeout, Integer) 'timeout was not restarted
+                                    End If
+                                Loop
+
+                                tmpSTR = New String("")
+                                'Πέρασμα των εξαγόμενων σημάτων στον Buffer
+                                For j = 0 To tmpTxtArr.Length - 1
+                                    If tmpTxtArr(j) Is Nothing Then Exit For
+                                    tmpSTR = tmpSTR & tmpTxtArr(j)
+                                Next
+
+                                frmMain.readData += tmpSTR
+
+                            Case "DGfD"
+                                System.Windows.Forms.Application.DoEvents()
+                                Thread.Sleep(50)
+                                Q3strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), "C"c, "G", MsgNo)
+                                m_CommPort.Write(Q3strFrame)
+                                Thread.Sleep(100)
+
+                                'Ανάγνωση απο COM1
+                                [tO] = CType(DEV.Timeout, Integer)
+                                tmpSTR = "" 'Καθάρισε τον buffer
+
+                                Do
+
+                                    Try
+                                        m_CommPort.Read(1)
+                                    Catch ex As Exception
+                                    End Try
+
+                                    tmpChar = Chr(m_CommPort.InputStream(0))
+                                    [tO] = [tO] - 100
+                                    If tmpChar = "" Then
+                                        If [tO] < 0 Then
+                                            Throw New Exception("Timeout error")
+                                        End If
+                                    ElseIf tmpChar = Chr(4) Then
+                                        Exit Do
+                                    Else
+                                        If m_CommPort.InputStream(0) > 0 And m_CommPort.InputStream(0) <= 255 Then
+                                            tmpSTR = tmpSTR + tmpChar
+                                        End If
+                                    End If
+
+                                Loop
+                                'Εδώ επιστρέφει: sGGid*indm*type*widthhex*heighthexPath to file.
+
+
+                                If tmpSTR.Substring(5, 3) = "SGG" Then
+                                    tempGr.grph_FileNumber = CInt("&H" & tmpSTR.Substring(9, 2))
+                                    tempGr.grph_Index = CInt("&H" & tmpSTR.Substring(11, 2))
+                                    tempGr.grph_Type = CInt("&H" & tmpSTR.Substring(13, 2))
+                                    tempGr.grph_Width = CInt("&H" & tmpSTR.Substring(15, 4))
+                                    tempGr.grph_Height = CInt("&H" & tmpSTR.Substring(19, 4))
+                                    Try
+                                        tempGr.grph_FileName = tmpSTR.Substring(23)
+                                    Catch Ex7 As Exception
+                                        tempGr.grph_FileName = ""
+                                    End Try
+                                Else
+                                    MsgBox("Error in reading graphic properties: " & tmpSTR.Substring(5, 3), MsgBoxStyle.OkOnly, "Error Code:C0032x0")
+                                End If
+
+                                'Τώρα ζητά το αρχείο απο το device.
+                                Q3strFrame = t.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "G"c, "C"c) 'Saving file
+                                m_CommPort.Write(Q3strFrame)
+
+                                'receive the Q message with the data
+                                Thread.Sleep(200)
+                                [tO] = CType(DEV.Timeout, Integer)
+                                tmpSTR = "" 'Καθάρισε τον buffer
+                                tmpStrArr = New String(65535) {}
+                                j2 = 0
+                                'Reading byte by byte until a byte = Termination(EOT)
+                                Do
+
+                                    Try
+                                        m_CommPort.Read(1)
+                                    Catch ex2 As Exception
+                                    End Try
+
+                                    tmpChar = Chr(m_CommPort.InputStream(0))
+
+                                    [tO] = [tO] - 100
+                                    If tmpChar = "" Then
+                                        If [tO] < 0 Then
+                                            MsgBox("Timeout error")
+                                            Throw New Exception("Timeout error")
+                                        Else
+                                            Thread.Sleep(100)
+                                        End If
+                                    Else
+
+                                        Try
+                                            hexNum = convHex(Hex(MsgNo), 2)
+                                            tmp = "WGC" & hexNum & "0000"
+                                            i = CType(tmpSTR, String).IndexOf(tmp)
+                                            If i < 0 Then
+                                                tmp = "WGC" & hexNum & "FFFF"
+                                                i = CType(tmpSTR, String).IndexOf(tmp)
+                                            End If
+                                        Catch ex1 As Exception
+                                            i = -1
+                                        End Try 'EOT
+                                        If tmpChar = Chr(4) And i > 0 Then
+                                            tmpSTR = tmpSTR & tmpChar
+                                            tmpStrArr(j2) = tmpSTR
+                                            Exit Do
+                                        Else
+                                            If m_CommPort.InputStream(0) > 0 And m_CommPort.InputStream(0) <= 255 Then
+                                                tmpSTR = tmpSTR + tmpChar
+                                                If tmpChar = Chr(4) Then
+                                                    tmpStrArr(j2) = tmpSTR
+                                                    j2 += 1
+                                                    tmpSTR = New String("")
+                                                End If
+
+                                            End If
+                                        End If
+                                        [tO] = CType(DEV.Timeout, Integer)
+                                    End If
+
+                                Loop
+
+                                tmpSTR = New String("")
+                                'Πέρασμα των εξαγόμενων σημάτων στον Buffer
+                                For j = 0 To tmpStrArr.Length - 1
+                                    If tmpStrArr(j) Is Nothing Then Exit For
+                                    tmpSTR = tmpSTR & tmpStrArr(j)
+                                Next
+                                tempGr.grph_Data = tmpSTR
+
+                        End Select
+
+                    Case 2
+
+                    Case 3
+                        Select Case ComScen
+                            Case "DfD"
+                                System.Windows.Forms.Application.DoEvents()
+                                Thread.Sleep(50)
+                                retries = 3
+                                QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "C", MsgNo)
+                                data = StringToByteArray(QstrFrame)
+Q1F:
+                                'Αποστολή frame στο Socket
+
+                                myClient.GetStream.Write(data, 0, data.Length)
+
+                                'Χρόνος για απάντηση απο το Device.
+                                egr = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
+
+                                Array.Clear(rcvBuf, 0, rcvBuf.Length)
+
+                                Do
+
+                                    Thread.Sleep(100)
+                                    egr -= 100
+                                    If myClient.GetStream.DataAvailable Then
+
+                                        Thread.Sleep(100)
+                                        myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
+                                        For i = 0 To rcvBuf.Length - 1
+                                            If rcvBuf(i) > 0 Then
+                                                tmpChar = Chr(rcvBuf(i))
+                                                If rcvBuf(i) = Hex(&H1) Then
+                                                    readReady = True
+                                                End If
+                                                If readReady Then
+                                                    str += tmpChar
+                                                End If
+                                            End If
+                                        Next
+                                        tmpSTR = str
+                                        Exit Do
+                                    Else
+                                        'Check for timeout
+                                        If egr < 0 Then
+                                            If retries > 0 Then
+                                                retries -= 1
+                                                Array.Clear(rcvBuf, 0, rcvBuf.Length)
+                                                GoTo Q1F
+                                            Else
+                                                Throw New Exception
+                                            End If
+                                        Else
+                                            Thread.Sleep(200)
+                                            egr -= 200
+                                        End If
+                                    End If
+                                Loop
+
+                                'Μεταφορά των δεδομένων για παρακολούθηση στην οθόνη
+                                frmMain.readData = tmpSTR
+
+                                'λήψη των περιεχομένων και προσθήκη στον readData
+                                QstrFrame = t.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "T"c, memoryType)
+                                data = StringToByteArray(QstrFrame)
+                                myClient.GetStream.Write(data, 0, data.Length)
+
+                                'Wait for answer;
+                                Thread.Sleep(200)
+
+                                'Ανάγνωση απο το Socket
+                                cnt = 1
+                                tmpSTR = "" 'Καθάρισε τον buffer
+                                Array.Clear(rcvBuf, 0, rcvBuf.Length)
+
+                                rNum = 10 'for Eternet 10 repeats
+                                While rNum > 0
+                                    If myClient.GetStream.DataAvailable Then
+                                        rNum = 0
+                                        Thread.Sleep(1000)
+                                        myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
+                                        For i = 0 To rcvBuf.Length - 1
+                                            If rcvBuf(i) > 0 Then
+                                                tmpChar = Chr(rcvBuf(i))
+                                                If rcvBuf(i) = Hex(&H1) Then
+                                                    readReady = True
+                                                End If
+                                                If readReady Then
+                                                    str += tmpChar
+                                                End If
+                                            End If
+                                        Next
+                                        tmpSTR = str
+                                    Else
+                                        rNum -= 1
+                                        Thread.Sleep(200)
+                                    End If
+                                End While
+                                frmMain.readData = tmpSTR
+
+                            Case "DGfD"
+                                'Start-Stop transmission
+                                Thread.Sleep(50)
+                                tempGr.grph_Data = ""
+
+                                Q3strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), "C"c, "G", MsgNo)
+                                data = StringToByteArray(Q3strFrame)
+                                retries = 3
+Q1DG:
+                                'Αποστολή frame στο Socket
+
+                                myClient.GetStream.Write(data, 0, data.Length)
+                                'Πρώτα αναμένει μήνυμα ένδειξης για διαθεσιμότητα
+                                egr = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
+                                tmpSTR = "" 'Καθάρισε τον buffer
+                                Array.Clear(rcvBuf, 0, rcvBuf.Length)
+
+                                Do
+
+                                    Thread.Sleep(100)
+                                    egr -= 100
+                                    If myClient.GetStream.DataAvailable Then
+                                        Thread.Sleep(100)
+                                        myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
+                                        For i = 0 To rcvBuf.Length - 1
+                                            If rcvBuf(i) > 0 Then
+                                                tmpChar = Chr(rcvBuf(i))
+                                                If rcvBuf(i) = Hex(&H1) Then
+                                                    readReady = True
+                                                End If
+                                                If readReady Then
+                                                    str += tmpChar
+                                                End If
+                                            End If
+                                        Next
+                                        tmpSTR = str
+                                        Exit Do
+                                    Else
+                                        If egr < 0 Then
+                                            If retries > 0 Then
+                                                retries -= 1
+                                                Array.Clear(rcvBuf, 0, rcvBuf.Length)
+                                                GoTo Q1DG
+                                            Else
+                                                Throw New Exception
+                                            End If
+                                        Else
+                                            Thread.Sleep(200)
+                                            egr -= 200
+                                            Array.Clear(rcvBuf, 0, rcvBuf.Length)
+                                        End If
+                                    End If
+                                Loop
+                                'Εδώ επιστρέφει: sGGid*indm*type*widthhex*heighthexPath to file.
+
+                                If tmpSTR.IndexOf("SGG") > 0 Then
+                                    Try
+                                        tmpSTR = tmpSTR.Substring(tmpSTR.IndexOf("SGG") - 5)
+                                    Catch Ex As Exception
+                                    End Try
+                                End If
+
+                                If tmpSTR.Substring(5, 3) = "SGG" Then
+                                    tempGr.grph_FileNumber = CInt("&H" & tmpSTR.Substring(9, 2))
+                                    tempGr.grph_Index = CInt("&H" & tmpSTR.Substring(11, 2))
+                                    tempGr.grph_Type = CInt("&H" & tmpSTR.Substring(13, 2))
+                                    tempGr.grph_Width = CInt("&H" & tmpSTR.Substring(15, 4))
+                                    tempGr.grph_Height = CInt("&H" & tmpSTR.Substring(19, 4))
+                                    Try
+                                        tempGr.grph_FileName = tmpSTR.Substring(23)
+                                    Catch Ex As Exception
+                                        tempGr.grph_FileName = ""
+                                    End Try
+                                Else
+                                    MsgBox("Error in reading graphic properties: " & tmpSTR.Substring(5, 3), MsgBoxStyle.OkOnly, "Error Code:C0032x0")
+                                End If
+
+                                'Τώρα ζητά το αρχείο απο το device.
+                                str = ""
+
+                                QstrFrame = t.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "G"c, "C"c) 'Saving file
+                                data = StringToByteArray(QstrFrame)
+                                myClient.GetStream.Write(data, 0, data.Length)
+
+                                egr = CType(DEV.IPTimeout, Integer)
+                                serBytes = CType(tempGr.grph_Width * tempGr.grph_Height / 2, Integer)
+                                grData = New Byte(serBytes) {}
+                                Array.Clear(grData, 0, grData.Length)
+                                Thread.Sleep(serBytes)
+
+                                Do
+
+                                    Thread.Sleep(200)
+                                    egr -= 200
+                                    If myClient.GetStream.DataAvailable Then
+                                        myClient.GetStream.Read(grData, 0, grData.Length)
+
+                                        For i = 0 To grData.Length - 1
+                                            If grData(i) > 0 Then
+                                                tmpChar = Chr(grData(i))
+                                                If grData(i) = Hex(&H1) Then
+                                                    readReady = True
+                                                End If
+                                                If readReady Then
+                                                    str += tmpChar
+                                                End If
+                                            End If
+                                        Next
+                                        tmpSTR = str
+                                        Exit Do
+                                    Else
+                                        ' Check for timeout
+                                        If egr < 0 Then
+                                            MsgBox("Reading Timeout")
+                                            Throw New Exception
+                                        Else
+                                            Thread.Sleep(400)
+                                            egr -= 400
+                                        End If
+                                    End If
+                                Loop
+
+                                tempGr.grph_Data = tmpSTR
+                        End Select
+
+                        tmpSTR = ""
+
+                End Select
+
+            End If
+
+            'UF1 - Propagate from Master to Slave 
+            If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Then
+                'Δημιουργία frame για update 
+                Q1strFrame = New String("")
+
+                Select Case type
+
+                    Case 1
+                        If ComScen = "UGtD" Then
+                            Q1strFrame = t.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 8)
+                        Else
+                            Q1strFrame = t.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 7)
+                        End If
+                        m_CommPort.Write(Q1strFrame)
+                        Thread.Sleep(100)
+
+                    Case 2
+                        If ComScen = "UGtD" Then
+                            Q1strFrame = t.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 8)
+                        Else
+                            Q1strFrame = t.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 7)
+                        End If
+                        m_CommPort.Write(Q1strFrame)
+                        Thread.Sleep(100)
+
+                    Case 3
+                        'Δημιουργία frame για Ethernet
+                        If ComScen = "UGtD" Then
+                            Q1strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 8)
+                        Else
+                            Q1strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 7)
+                        End If
+                        'Αποστολή frame στο Socket
+                        data = StringToByteArray(Q1strFrame)
+                        myClient.GetStream.Write(data, 0, data.Length)
+                        Thread.Sleep(400)
+                End Select
+
+            End If
+
+            'UF2 - Propagate from Master to Slave 
+            If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Then
+                'Δημιουργία frame για update 
+                Q2strFrame = New String("")
+                Select Case type
+
+                    Case 1
+
+                    Case 2
+
+                    Case 3
+                        '(Vote) Λήψη απάντησης απο Ethernet
+                        If ComScen = "UGtD" Then
+                            Q2strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, CType("s", String), MsgNo)
+                        Else
+                            Q2strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, CType("S", String), MsgNo)
+                        End If
+                        data = StringToByteArray(Q2strFrame)
+Q3F:
+                        retriesForEthernet = 2
+Q3F1:
+                        'Αποστολή frame στο Socket                       
+                        myClient.GetStream.Write(data, 0, data.Length)
+                        'Χρόνος για απάντηση απο το Device.
+                        egr = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
+                        Array.Clear(rcvBuf, 0, rcvBuf.Length)
+
+                        Do
+
+                            Thread.Sleep(100)
+                            egr -= 100
+                            If myClient.GetStream.DataAvailable Then
+                                Thread.Sleep(100)
+                                myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
+                                For i = 0 To rcvBuf.Length - 1
+                                    If rcvBuf(i) > 0 Then
+                                        tmpChar = Chr(rcvBuf(i))
+                                        tmpSTR = tmpSTR & tmpChar
+                                    End If
+                                Next
+                                GoTo Q3F2
+
+                            Else
+                                'Check for timeout
+                                If egr < 0 Then
+                                    If retriesForEthernet > 0 Then
+                                        retriesForEthernet -= 1
+                                        Array.Clear(rcvBuf, 0, rcvBuf.Length)
+                                        GoTo Q3F1
+                                    Else
+                                        MsgBox("Timeout error")
+                                        Exit Do
+                                    End If
+                                End If
+                            End If
+                        Loop
+Q3F2:
+                        If ComScen = "UGtD" Then
+
+                            chkResp = CType(tmpSTR, String).IndexOf("Ss" & CType(memoryType, String) & "0" & Hex(MsgNo) & "4")
+                            If chkResp < 0 Then
+                                chkResp = CType(tmpSTR, String).IndexOf("Ss" & memoryType & Hex(MsgNo) & "4")
+                            End If
+                            If chkResp < 0 Then
+                                chkResp = CType(tmpSTR, String).IndexOf("Ss" & CType(memoryType, String) & "0" & Hex(MsgNo) & "3")
+                                If chkResp > 0 Then
+                                    tmpSTR = ""
+                                    GoTo Q3F
+                                Else
+                                    chkResp = tmpSTR.IndexOf("Ss" & memoryType & Hex(MsgNo) & "3")
+                                    If chkResp > 0 Then
+                                        tmpSTR = ""
+                                        GoTo Q3F
+                                    End If
+                                End If
+                            End If
+                        Else
+                            'Validate
+                            chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & "0" & Hex(MsgNo) & "4")
+                            If chkResp < 0 Then
+                                chkResp = tmpSTR.IndexOf("SS" & memoryType & Hex(MsgNo) & "4")
+                            End If
+                            If chkResp < 0 Then
+                                chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & "0" & Hex(MsgNo) & "3")
+                                If chkResp > 0 Then
+                                    tmpSTR = ""
+                                    GoTo Q3F
+                                Else
+                                    chkResp = tmpSTR.IndexOf("SS" & memoryType & Hex(MsgNo) & "3")
+                                    If chkResp > 0 Then
+                                        tmpSTR = ""
+                                        GoTo Q3F
+                                    End If
+                                End If
+                            End If
+                        End If
+
+                End Select
+
+            End If
+
+            If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Then
+                If chkResp < 0 Then
+                    MsgBox("An error occured. The message transmited but could not be activated because it is not Valid(4).Please try again." & Chr(13) & Chr(13) & "[Status did not change to VALID(4). Device Respond: " + tmpSTR.Replace(Chr(0), "") + "] - Check 'Transmition.log'", MsgBoxStyle.Critical, "Error Code:C0033x0")
+                    If type = 1 Then
+                        m_CommPort.Close()
+                    End If
+                    If type = 3 Then
+                        myClient.Close()
+                        netStream.Close()
+                    End If
+                    Exit Sub
+                End If
+                System.Windows.Forms.Application.DoEvents()
+                str = ""
+            End If
+
+
+            strFrame = New String("")
+            If ComScen = "U&A" Or ComScen = "SP" Then
+                memT = memoryType
+
+                Select Case type
+                    Case 1
+                        'Δημιουργία frame για activation 
+                        'Ενεργοποίηση στο device περνώντας μήνυμα SA
+                        strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memT, "A", actPriority, actTime, actCRC, 0)
+                        m_CommPort.Write(strFrame)
+                        Thread.Sleep(100)
+
+                    Case 2
+
+                    Case 3
+                        'Δημιουργία frame για Ethernet
+                        strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memT, "A", actPriority, actTime, actCRC, 0)
+                        data = StringToByteArray(strFrame)
+                        'Αποστολή frame στο Socket
+                        myClient.GetStream.Write(data, 0, data.Length)
+                        Thread.Sleep(100)
+                End Select
+                System.Windows.Forms.Application.DoEvents()
+
+            End If
+
+
+            If ComScen = "U&A" Or ComScen = "SP" Then
+                q = New String("")
+                Select Case type
+
+                    Case 1
+                        'Ανάγνωση απο COM1
+                        tmpSTR = "" 'Καθάρισε τον buffer
+
+                        q = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memT, "A", 0)
+                        m_CommPort.Write(q)
+                        pksize = 10
+                        Do
+
+                            Try
+                                m_CommPort.Read(1)
+                            Catch ex As Exception
+                            End Try
+                            tmpChar = Chr(m_CommPort.InputStream(0))
+
+                            If tmpChar = "" Or tmpChar = Nothing Then
+                                pksize = pksize - 1
+                                If pksize = 0 Then
+                                    Exit Do
+                                End If
+                            ElseIf tmpChar = Chr(4) Then
+                                Exit Do
+                            Else
+                                pksize = 10
+                                tmpSTR = tmpSTR + tmpChar
+                            End If
+
+                        Loop
+
+                        chkResp = tmpSTR.IndexOf("SA" & CType(memT, String) & "0" & Hex(MsgNo))
+                        If chkResp < 0 Then
+                            chkResp = tmpSTR.IndexOf("SA" & CType(memT, String) & Hex(MsgNo))
+                        End If
+
+                    Case 2
+
+                    Case 3
+
+                        q = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memT, "A", 0)
+                        data = StringToByteArray(q)
+
+                        'Αποστολή frame στο Socket
+                        myClient.GetStream.Write(data, 0, data.Length)
+                        Thread.Sleep(CInt(DEV.IPTimeout / 5)) '==> TimeOut / 5
+                        Array.Clear(rcvBuf, 0, rcvBuf.Length)
+
+                        Dim maxcounts As Integer = 5
+                        Do While maxcounts > 0
+
+                            If myClient.GetStream.DataAvailable Then
+                                maxcounts = 0
+                                While myClient.GetStream.DataAvailable
+                                    Thread.Sleep(200)
+                                    myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
+                                    For i = 0 To rcvBuf.Length - 1
+                                        If rcvBuf(i) > 0 Then
+                                            tmpChar = Chr(rcvBuf(i))
+                                            str += tmpChar
+                                        End If
+                                    Next
+                                End While
+                                tmpSTR = str
+                            Else
+                                maxcounts = maxcounts - 1
+                                Thread.Sleep(100)
+                            End If
+
+                        Loop
+
+                        chkResp = tmpSTR.IndexOf("SA" & CType(memT, String) & "0" & Hex(MsgNo))
+                        If chkResp < 0 Then chkResp = tmpSTR.IndexOf("SA" & CType(memT, String) & Hex(MsgNo))
+
+                End Select
+
+            End If
+
+            If ComScen = "U&A" Or ComScen = "SP" Then
+                If chkResp < 0 Then
+                    MsgBox("An error occured. The message transmited and Validated(4) but could not be activated. Please try again." & Chr(13) & Chr(13) & "[Status did not change to Active. Device Respond: " + tmpSTR.Replace(Chr(0), "") + "] - Check 'Transmition.log'", MsgBoxStyle.Critical, "Error Code:C0034x0")
+                    If type = 1 Then
+                        m_CommPort.Close()
+                    End If
+                    If type = 3 Then
+                        myClient.Close()
+                        netStream.Close()
+                    End If
+                    Exit Sub
+                End If
+                System.Windows.Forms.Application.DoEvents()
+            End If
+
+            If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "DfD" Or ComScen = "SP" Or ComScen = "DGfD" Or ComScen = "UGtD" Or ComScen = "RfD" Or ComScen = "UFtD" Then
+                If type = 1 Then
+                    m_CommPort.Close()
+                End If
+                If type = 3 Then
+                    myClient.Close()
+                    netStream.Close()
+                End If
+            End If
+
+            Exit Sub
+
+        Catch ex As Exception
+            transmitOk = False
+            If type = 1 Then
+                m_CommPort.Close()
+            End If
+            If type = 3 Then
+                myClient.Close()
+                netStream.Close()
+            End If
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+
+    'Converts a decimal to a hexadecimal, and adds 0's until the size of the integer is digits in length
+    Public Function convHex(ByVal val As String, ByVal dig As Integer) As String
+        Try
+            While CType(val.Length.ToString(), Double) < CType(dig, Double)
+                val = "0" & val
+            End While
+
+            convHex = val
+
+        Catch ex As Exception
+            MsgBox(ex.Message(), , "Error Code:C0018x0")
+        End Try
+    End Function
+
+    'Επιστρέφει το Byte array απο το string
+    Private Function StringToByteArray(ByVal str As String) As Byte()
+
+        Dim charASCII As Integer
+        Dim j1 As Integer
+
+        Dim data() As Byte = New Byte(str.Length - 1) {}
+        For j1 = 0 To str.Length - 1
+            charASCII = AscW(str.Substring(j1, 1))
+            If charASCII > 900 Then charASCII = charASCII - 720
+            data(j1) = charASCII
+        Next
+        Return data
+    End Function
+
+    Public Sub setGraph(ByVal actMsg As Short, ByVal memoryType As Char, ByVal graphicString As String, ByVal wdth As Integer, ByVal hgth As Integer, ByVal graphicType As Short, ByVal tempGr As clsGraphic)
+        grString = graphicString
+        grType = graphicType
+
+        Select Case DEV.ConnectionType
+            Case "CommPort"
+                commDev(1, actMsg, "UGtD", tempGr, memoryType, 255, wdth, hgth)
+
+            Case "Modem"
+
+            Case "Ethernet"
+                commDev(3, actMsg, "UGtD", tempGr, memoryType, 255, wdth, hgth)
+
+
+        End Select
+    End Sub
+
+End Module
