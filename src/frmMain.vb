@@ -69,7 +69,6 @@ Public Class frmMain
         'Serialize current scenario - Even if there is no scenario....
         serializeScenario(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "loader")
 
-        Application.Exit()
 
 
     End Sub
@@ -85,6 +84,9 @@ Public Class frmMain
         Catch ex As Exception
 
         End Try
+
+        ' Mono sizes a tool strip text box to its text; the minimum keeps the designer's width.
+        ToolStripTextBoxCommunicationSettings.TextBox.MinimumSize = ToolStripTextBoxCommunicationSettings.Size
 
         'Get communication settings for computer's serial ports
         ToolStripComboBoxCommunicationType.Items.Clear()

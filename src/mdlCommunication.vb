@@ -14,6 +14,9 @@ Module mdlCommunication
     Private grString As String
     Private grType As Short
     Friend netStream As Net.Sockets.NetworkStream
+    Friend m_CommPort As New ClassRs232
+    Friend myClient As Net.Sockets.TcpClient
+    Private tmpSTR As String
     Private retriesForEthernet As Integer
     Private fPath As String
     Private flString As String
