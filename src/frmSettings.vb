@@ -168,7 +168,7 @@ Public Class frmSettings
             ' the form load swallows it.
             Dim brightnessLevel As Integer = "&H" + replyBrightnessLevel.Substring(2, 2)
             TrackBarManualBrightnessLevel.Value = brightnessLevel
-            Select Case replyBrightnessLevel.Substring(4, 2)
+            Select Case replyBrightnessLevel.Substring(5, 2)
                 Case "00"
                     RadioButtonManual.Checked = True
                 Case "11"

@@ -293,7 +293,7 @@ Q1:
                 If chkResp < 0 Then
                     MsgBox("An error in transmision occured. Cannot transmit message. Please try again." + Chr(13) + Chr(13) + "[Status did not change to MODIFYING(2). Device Respond: " + tmpSTR.Replace(Chr(0), "") + "]", MsgBoxStyle.Critical, "Error Code:C0031x0")
                     If type = 1 Then
-                        m_CommPort.Close()
+                        DEV.disconnectDevice()
                     End If
                     If type = 3 Then
                         myClient.Close()
@@ -1052,7 +1052,7 @@ Q3F2:
                 If chkResp < 0 Then
                     MsgBox("An error occured. The message transmited but could not be activated because it is not Valid(4).Please try again." & Chr(13) & Chr(13) & "[Status did not change to VALID(4). Device Respond: " + tmpSTR.Replace(Chr(0), "") + "] - Check 'Transmition.log'", MsgBoxStyle.Critical, "Error Code:C0033x0")
                     If type = 1 Then
-                        m_CommPort.Close()
+                        DEV.disconnectDevice()
                     End If
                     If type = 3 Then
                         myClient.Close()
@@ -1176,7 +1176,7 @@ Q3F2:
                 If chkResp < 0 Then
                     MsgBox("An error occured. The message transmited and Validated(4) but could not be activated. Please try again." & Chr(13) & Chr(13) & "[Status did not change to Active. Device Respond: " + tmpSTR.Replace(Chr(0), "") + "] - Check 'Transmition.log'", MsgBoxStyle.Critical, "Error Code:C0034x0")
                     If type = 1 Then
-                        m_CommPort.Close()
+                        DEV.disconnectDevice()
                     End If
                     If type = 3 Then
                         myClient.Close()
@@ -1189,7 +1189,7 @@ Q3F2:
 
             If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "DfD" Or ComScen = "SP" Or ComScen = "DGfD" Or ComScen = "UGtD" Or ComScen = "RfD" Or ComScen = "UFtD" Then
                 If type = 1 Then
-                    m_CommPort.Close()
+                    DEV.disconnectDevice()
                 End If
                 If type = 3 Then
                     myClient.Close()
@@ -1202,7 +1202,7 @@ Q3F2:
         Catch ex As Exception
             transmitOk = False
             If type = 1 Then
-                m_CommPort.Close()
+                DEV.disconnectDevice()
             End If
             If type = 3 Then
                 myClient.Close()
