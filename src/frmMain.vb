@@ -96,6 +96,12 @@ Public Class frmMain
             ToolStripComboBoxCommunicationType.Items.Add(sp)
         Next
 
+        ' Until a saved library is loaded, every slot is empty, marked "..." as the library form expects.
+        For i = 0 To 19
+            pbArray(i) = New PictureBox
+            lblArray(i) = New Label With {.Text = "..."}
+        Next
+
         'Deserialize the last scenario (when program starts)
         deserializeScenario(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "loader")
 
