@@ -75,7 +75,7 @@ Public Class Display
                 file.Data &= cmd.Substring(9)
                 file.Complete = (block = "0000" OrElse block = "FFFF")
             End If
-        ElseIf Regex.IsMatch(cmd, "^SGC[0-9A-F]{16}$") Then
+        ElseIf Regex.IsMatch(cmd, "^SGC[0-9A-F]{14}$") Then
             Dim file As StoredFile = Nothing
             If Graphics.TryGetValue(cmd.Substring(3, 2), file) Then
                 file.Properties = "type " & cmd.Substring(7, 2) & ", width " & Convert.ToInt32(cmd.Substring(9, 4), 16) & ", height " & Convert.ToInt32(cmd.Substring(13, 4), 16)

@@ -1,0 +1,117 @@
+Imports DisplayStandIn
+
+''' <summary>The device jobs over Ethernet, against the display stand-in on 127.0.0.1.</summary>
+Public Class DeviceTests
+    ''' <summary>Starts a display stand-in and points the main window at it.</summary>
+    Private Shared Function Connect(main As frmMain) As Display
+        Dim display As New Display With {.Log = Sub(line) Console.WriteLine("display: " & line)}
+        Dim port As Integer = DirectCast(display.Listen(0).LocalEndpoint, Net.IPEndPoint).Port
+        main.ToolStripComboBoxCommunicationType.SelectedIndex = 0
+        main.ToolStripTextBoxCommunicationSettings.Text = "127.0.0.1:" & port
+        Return display
+    End Function
+
+    Private Shared Sub AddShown(main As frmMain, kind As String, Optional text As String = "")
+        UI.AddMessage(main.btnAdd, Sub(dialog)
+                                       dialog.combKind.SelectedItem = kind
+                                       dialog.cbDisplay.Checked = True
+                                       If text <> "" Then dialog.txtText.Text = text
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UploadSendsTheScenarioAsScenario01AndActivatesScenario5A()
+        UI.Run(Sub()
+                   Dim messages = UI.CollectMessages()
+                   Dim main = UI.StartMain(fresh:=True)
+                   Dim display = Connect(main)
+                   AddShown(main, "Text", "Hello")
+                   AddShown(main, "Time")
+                   main.ToolStripButtonUpload.PerformClick()
+
+                   Assert.Equal(4, display.Scenarios("01").State)
+                   Assert.Equal("[et1][cf255][pt10o0][f51,99,32,3,1,A[fo0]Hello][np][pt10o0][f51,99,32,3,1,A[fo0]%H%%%M]", display.Scenarios("01").Data)
+                   Assert.Equal(4, display.Scenarios("5A").State)
+                   Assert.Equal("XC010000", display.Scenarios("5A").Data)
+                   Assert.Equal("5A", display.ActiveScenario)
+                   Assert.Single(messages)
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsShowAndSetBrightnessTimeAndDate()
+        UI.Run(Sub()
+                   UI.CollectMessages()
+                   Dim main = UI.StartMain()
+                   Dim display = Connect(main)
+                   Dim shown As New List(Of String)
+                   Dim openSettings = Sub(work As Action(Of frmSettings))
+                                          UI.WhenShown(Of frmSettings)(Sub(settings)
+                                                                           shown.Add(If(settings.RadioButtonAutomatic.Checked, "Automatic ", "Manual ") & settings.TrackBarManualBrightnessLevel.Value & " " & settings.TrackBarAutoMinLevel.Value & "-" & settings.TrackBarAutoMaxLevel.Value)
+                                                                           work(settings)
+                                                                           settings.btnClose.PerformClick()
+                                                                       End Sub)
+                                          main.ToolStripButton1.PerformClick()
+                                      End Sub
+                   openSettings(Sub(settings)
+                                    settings.TrackBarManualBrightnessLevel.Value = 12
+                                    settings.btnSetBrightness.PerformClick()
+                                End Sub)
+                   Assert.Equal({12, "00"}, {display.Level, display.Mode})
+                   Assert.True(display.Saved)
+                   openSettings(Sub(settings)
+                                    settings.RadioButtonAutomatic.Checked = True
+                                    settings.TrackBarAutoMinLevel.Value = 3
+                                    settings.TrackBarAutoMaxLevel.Value = 10
+                                    settings.btnSetBrightness.PerformClick()
+                                End Sub)
+                   Assert.Equal({"22", 3, 10}, {display.Mode, display.MinLevel, display.MaxLevel})
+                   openSettings(Sub(settings)
+                                    settings.btnSetTime.PerformClick()
+                                    settings.btnSetDate.PerformClick()
+                                End Sub)
+                   Assert.Equal({"Manual 8 1-16", "Manual 12 1-16", "Automatic 1 3-10"}, shown)
+                   Assert.Equal(Now.ToString("dd/MM/yyyy") & " weekday " & CInt(Now.DayOfWeek), display.DateSet)
+                   Assert.InRange(Now - Date.Parse(display.TimeSet), TimeSpan.Zero, TimeSpan.FromSeconds(10))
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SendLibrarySendsEachPictureAsGreyLevels()
+        UI.Run(Sub()
+                   Dim messages = UI.CollectMessages()
+                   Dim main = UI.StartMain(fresh:=True)
+                   Dim display = Connect(main)
+                   LibraryTests.InLibrary(main, Sub(library)
+                                                    LibraryTests.AddPicture(library, LibraryTests.Picture("grey1.png", 3, 2, 100))
+                                                    LibraryTests.AddPicture(library, LibraryTests.Picture("grey2.png", 2, 2, 200))
+                                                    library.btnSendDeviceLibrary.PerformClick()
+                                                End Sub)
+                   Assert.Equal("type 02, width 3, height 2", display.Graphics("01").Properties)
+                   Assert.Equal("646465646565", display.Graphics("01").Data)
+                   Assert.Equal("type 02, width 2, height 2", display.Graphics("02").Properties)
+                   Assert.Equal("C8C8C8C9", display.Graphics("02").Data)
+                   Assert.Equal({4, 4}, {display.Graphics("01").State, display.Graphics("02").State})
+                   Assert.Single(messages)
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WithNoCommunicationTypeUploadAndSettingsAskForADevice()
+        UI.Run(Sub()
+                   Dim messages = UI.CollectMessages()
+                   Dim main = UI.StartMain()
+                   main.ToolStripComboBoxCommunicationType.Text = ""
+                   AddShown(main, "Text", "Hello")
+                   main.ToolStripButtonUpload.PerformClick()
+                   UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
+                   main.ToolStripButton1.PerformClick()
+                   UI.Settle()
+                   Assert.Equal({"Select device to connect!", "Select device to connect!"}, messages.Select(Function(m) m.Trim()))
+                   main.Close()
+               End Sub)
+    End Sub
+End Class
