@@ -1,5 +1,3 @@
-Imports DisplayStandIn
-
 ''' <summary>The device jobs over Ethernet, against the display stand-in on 127.0.0.1.</summary>
 Public Class DeviceTests
     ''' <summary>Starts a display stand-in and points the main window at it.</summary>
