@@ -9,22 +9,14 @@ Public Class DeviceTests
         Return display
     End Function
 
-    Private Shared Sub AddShown(main As frmMain, kind As String, Optional text As String = "")
-        UI.AddMessage(main.btnAdd, Sub(dialog)
-                                       dialog.combKind.SelectedItem = kind
-                                       dialog.cbDisplay.Checked = True
-                                       If text <> "" Then dialog.txtText.Text = text
-                                   End Sub)
-    End Sub
-
     <Fact>
     Public Sub UploadSendsTheScenarioAsScenario01AndActivatesScenario5A()
         UI.Run(Sub()
                    Dim messages = UI.CollectMessages()
                    Dim main = UI.StartMain(fresh:=True)
                    Dim display = Connect(main)
-                   AddShown(main, "Text", "Hello")
-                   AddShown(main, "Time")
+                   UI.AddMessage(main, "Text", "Hello", shown:=True)
+                   UI.AddMessage(main, "Time", shown:=True)
                    main.ToolStripButtonUpload.PerformClick()
 
                    Assert.Equal(4, display.Scenarios("01").State)
@@ -103,7 +95,7 @@ Public Class DeviceTests
                    Dim messages = UI.CollectMessages()
                    Dim main = UI.StartMain()
                    main.ToolStripComboBoxCommunicationType.Text = ""
-                   AddShown(main, "Text", "Hello")
+                   UI.AddMessage(main, "Text", "Hello", shown:=True)
                    main.ToolStripButtonUpload.PerformClick()
                    UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
                    main.ToolStripButton1.PerformClick()

@@ -110,10 +110,11 @@ Public Module UI
         Settle()
     End Sub
 
-    ''' <summary>Adds a message of the given kind and text with the Add button.</summary>
-    Public Sub AddMessage(main As frmMain, kind As String, Optional text As String = "")
+    ''' <summary>Adds a message of the given kind and text with the Add button, shown on the display or not.</summary>
+    Public Sub AddMessage(main As frmMain, kind As String, Optional text As String = "", Optional shown As Boolean = False)
         AddMessage(main.btnAdd, Sub(dialog)
                                     dialog.combKind.SelectedItem = kind
+                                    dialog.cbDisplay.Checked = shown
                                     If text <> "" Then dialog.txtText.Text = text
                                 End Sub)
     End Sub
