@@ -1058,6 +1058,7 @@ Public Class frmMain
                 theDevice.writeToDevice(strActivateScen)
             End If
             ToolStripProgressBar.Value = CInt(ToolStripProgressBar.Maximum / 8) * 8
+            theDevice.disconnectDevice_Func()
         Catch
             theDevice.disconnectDevice_Func()
 

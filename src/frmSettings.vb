@@ -192,7 +192,7 @@ Public Class frmSettings
 
         frmMain.myDEVICE.Address = mySavAddress
         Try
-
+            frmMain.myDEVICE.disconnectDevice()
         Catch ex As Exception
         End Try
     End Sub

@@ -90,6 +90,28 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub SendLibraryStillReachesTheDisplayAfterUploadAndSettings()
+        UI.Run(Sub()
+                   Dim messages = UI.CollectMessages()
+                   Dim main = UI.StartMain(fresh:=True)
+                   Dim display = Connect(main)
+                   UI.AddMessage(main, "Text", "Hello", shown:=True)
+                   main.ToolStripButtonUpload.PerformClick()
+                   UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
+                   main.ToolStripButton1.PerformClick()
+                   LibraryTests.InLibrary(main, Sub(library)
+                                                    LibraryTests.AddPicture(library, LibraryTests.Picture("after1.png", 3, 2, 100))
+                                                    LibraryTests.AddPicture(library, LibraryTests.Picture("after2.png", 2, 2, 200))
+                                                    library.btnSendDeviceLibrary.PerformClick()
+                                                End Sub)
+                   Assert.Equal(4, display.Scenarios("01").State)
+                   Assert.Equal({4, 4}, {display.Graphics("01").State, display.Graphics("02").State})
+                   Assert.Single(messages)
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub WithNoCommunicationTypeUploadAndSettingsAskForADevice()
         UI.Run(Sub()
                    Dim messages = UI.CollectMessages()
