@@ -9,6 +9,15 @@ Public Class DeviceTests
         Return display
     End Function
 
+    ''' <summary>Adds two pictures to the library and sends it to the display.</summary>
+    Private Shared Sub SendLibrary(main As frmMain)
+        LibraryTests.InLibrary(main, Sub(library)
+                                         LibraryTests.AddPicture(library, LibraryTests.Picture("grey1.png", 3, 2, 100))
+                                         LibraryTests.AddPicture(library, LibraryTests.Picture("grey2.png", 2, 2, 200))
+                                         library.btnSendDeviceLibrary.PerformClick()
+                                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub UploadSendsTheScenarioAsScenario01AndActivatesScenario5A()
         UI.Run(Sub()
@@ -74,11 +83,7 @@ Public Class DeviceTests
                    Dim messages = UI.CollectMessages()
                    Dim main = UI.StartMain(fresh:=True)
                    Dim display = Connect(main)
-                   LibraryTests.InLibrary(main, Sub(library)
-                                                    LibraryTests.AddPicture(library, LibraryTests.Picture("grey1.png", 3, 2, 100))
-                                                    LibraryTests.AddPicture(library, LibraryTests.Picture("grey2.png", 2, 2, 200))
-                                                    library.btnSendDeviceLibrary.PerformClick()
-                                                End Sub)
+                   SendLibrary(main)
                    Assert.Equal("type 02, width 3, height 2", display.Graphics("01").Properties)
                    Assert.Equal("646465646565", display.Graphics("01").Data)
                    Assert.Equal("type 02, width 2, height 2", display.Graphics("02").Properties)
@@ -99,11 +104,7 @@ Public Class DeviceTests
                    main.ToolStripButtonUpload.PerformClick()
                    UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
                    main.ToolStripButton1.PerformClick()
-                   LibraryTests.InLibrary(main, Sub(library)
-                                                    LibraryTests.AddPicture(library, LibraryTests.Picture("after1.png", 3, 2, 100))
-                                                    LibraryTests.AddPicture(library, LibraryTests.Picture("after2.png", 2, 2, 200))
-                                                    library.btnSendDeviceLibrary.PerformClick()
-                                                End Sub)
+                   SendLibrary(main)
                    Assert.Equal(4, display.Scenarios("01").State)
                    Assert.Equal({4, 4}, {display.Graphics("01").State, display.Graphics("02").State})
                    Assert.Single(messages)
