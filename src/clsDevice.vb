@@ -52,7 +52,7 @@ Public Class clsDevice
         If frmMain.connectionST = True Then Exit Sub
         Select Case ConnectionType
             Case "CommPort"
-                Call m_CommPort.Open(PortNumber, BaudRate, DataBits, ClassRs232.DataParity.Parity_None, StopBits, 512, Timeout)
+                Call m_CommPort.Open(PortNumber, BaudRate, DataBits, [Enum].Parse(GetType(ClassRs232.DataParity), "Parity_" & Parity), StopBits, 512, Timeout)
             Case "Modem"
             Case "Ethernet"
                 myClient = New Net.Sockets.TcpClient()
@@ -71,7 +71,7 @@ Public Class clsDevice
             Case "Modem"
             Case "Ethernet"
                 myClient.Close()
-                myNetStream.Close()
+                myNetStream?.Close()
         End Select
         frmMain.connectionST = False
     End Sub
@@ -83,7 +83,7 @@ Public Class clsDevice
             If frmMain.connectionST = True Then Return True
             Select Case ConnectionType
                 Case "CommPort"
-                    Call m_CommPort.Open(PortNumber, BaudRate, DataBits, ClassRs232.DataParity.Parity_None, StopBits, 512, Timeout)
+                    Call m_CommPort.Open(PortNumber, BaudRate, DataBits, [Enum].Parse(GetType(ClassRs232.DataParity), "Parity_" & Parity), StopBits, 512, Timeout)
                 Case "Modem"
                 Case "Ethernet"
                     myClient = New Net.Sockets.TcpClient()
@@ -94,6 +94,7 @@ Public Class clsDevice
             Return True
         Catch ex As Exception
             MsgBox(ex.Message)
+            myClient?.Close()
             frmMain.connectionST = False
             Return False
         End Try
@@ -106,7 +107,7 @@ Public Class clsDevice
                 Case "Modem"
                 Case "Ethernet"
                     myClient.Close()
-                    myNetStream.Close()
+                    myNetStream?.Close()
             End Select
             ' The flag is cleared even when closing fails, so a later connect will try to open
             ' again.
@@ -229,7 +230,7 @@ Public Class clsDevice
                         If myClient.GetStream.DataAvailable = True Then
                             i = 0
                             Do While myClient.GetStream.DataAvailable = True
-                                Array.Clear(InBuff, 0, InBuff.Length - 1)
+                                Array.Clear(InBuff, 0, InBuff.Length)
                                 myClient.GetStream.Read(InBuff, 0, InBuff.Length)
                                 Threading.Thread.Sleep(40 + addDelay)
                                 For i2 = 0 To InBuff.Length - 1
@@ -353,7 +354,7 @@ Public Class clsDevice
                                 i2 = 0
                                 Do While myClient.GetStream.DataAvailable = True
 
-                                    Array.Clear(InBuff, 0, InBuff.Length - 1)
+                                    Array.Clear(InBuff, 0, InBuff.Length)
                                     myClient.GetStream.Read(InBuff, 0, InBuff.Length)
                                     Threading.Thread.Sleep(50)
                                     For i3 = 0 To InBuff.Length - 1
@@ -467,6 +468,7 @@ Public Class clsDevice
                         If myClient.GetStream.DataAvailable = True Then
                             i2 = 0
                             Do While myClient.GetStream.DataAvailable = True
+                                Array.Clear(InBuff, 0, InBuff.Length)
                                 myClient.GetStream.Read(InBuff, 0, InBuff.Length)
                                 Threading.Thread.Sleep(10 + delay)
                                 For i1 = 0 To InBuff.Length - 1
@@ -542,6 +544,7 @@ Public Class clsDevice
                         If myClient.GetStream.DataAvailable = True Then
                             i = 0
                             Do While myClient.GetStream.DataAvailable = True
+                                Array.Clear(InBuff, 0, InBuff.Length)
                                 myClient.GetStream.Read(InBuff, 0, InBuff.Length)
                                 Threading.Thread.Sleep(10 + delay)
                                 For i1 = 0 To InBuff.Length - 1

@@ -6,6 +6,8 @@
 Public Class ClassRs232
     Public Enum DataParity
         Parity_None
+        Parity_Odd
+        Parity_Even
     End Enum
 
     Private port As IO.Ports.SerialPort
