@@ -508,7 +508,7 @@ Q1:
                                     tmpChar = Chr(m_CommPort.InputStream(0))
 
                                     [tO] = [tO] - 100
-                                    If tmpChar = "" Then
+                                    If tmpChar = "" Or tmpChar = Nothing Then
                                         If [tO] < 0 Then
                                             MsgBox("Timeout error")
                                             Throw New Exception("Timeout error")
@@ -575,7 +575,7 @@ Q1:
 
                                     tmpChar = Chr(m_CommPort.InputStream(0))
                                     [tO] = [tO] - 100
-                                    If tmpChar = "" Then
+                                    If tmpChar = "" Or tmpChar = Nothing Then
                                         If [tO] < 0 Then
                                             Throw New Exception("Timeout error")
                                         End If
@@ -627,7 +627,7 @@ Q1:
                                     tmpChar = Chr(m_CommPort.InputStream(0))
 
                                     [tO] = [tO] - 100
-                                    If tmpChar = "" Then
+                                    If tmpChar = "" Or tmpChar = Nothing Then
                                         If [tO] < 0 Then
                                             MsgBox("Timeout error")
                                             Throw New Exception("Timeout error")
@@ -871,6 +871,7 @@ Q1DG:
                                     Thread.Sleep(200)
                                     egr -= 200
                                     If myClient.GetStream.DataAvailable Then
+                                        Array.Clear(grData, 0, grData.Length)
                                         myClient.GetStream.Read(grData, 0, grData.Length)
 
                                         For i = 0 To grData.Length - 1
@@ -885,7 +886,9 @@ Q1DG:
                                             End If
                                         Next
                                         tmpSTR = str
-                                        Exit Do
+                                        ' The graphic may come in several packets: read on while more arrives.
+                                        Thread.Sleep(200)
+                                        If Not myClient.GetStream.DataAvailable Then Exit Do
                                     Else
                                         ' Check for timeout
                                         If egr < 0 Then
@@ -965,7 +968,11 @@ Q1DG:
                             Q2strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, CType("S", String), MsgNo)
                         End If
                         data = StringToByteArray(Q2strFrame)
+                        retries = 10
 Q3F:
+                        'Status 3 is asked for again, ten times at most
+                        retries -= 1
+                        If retries < 0 Then Throw New Exception("Status did not change to VALID(4)")
                         retriesForEthernet = 2
 Q3F1:
                         'Αποστολή frame στο Socket                       
@@ -1149,6 +1156,7 @@ Q3F2:
                                 maxcounts = 0
                                 While myClient.GetStream.DataAvailable
                                     Thread.Sleep(200)
+                                    Array.Clear(rcvBuf, 0, rcvBuf.Length)
                                     myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
                                     For i = 0 To rcvBuf.Length - 1
                                         If rcvBuf(i) > 0 Then
@@ -1206,7 +1214,7 @@ Q3F2:
             End If
             If type = 3 Then
                 myClient.Close()
-                netStream.Close()
+                netStream?.Close()
             End If
             MsgBox(ex.Message)
         End Try
