@@ -131,7 +131,7 @@ Public Class AeroForm
 
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         Else
 
@@ -338,6 +338,7 @@ Public Class AeroForm
 
             Else
                 MsgBox(" Select device to connect!")
+                Me.Cursor = Cursors.Default
 
                 frmMain.ToolStripProgressBar.Visible = Not frmMain.ToolStripProgressBar.Visible
                 Exit Sub
@@ -372,10 +373,10 @@ Public Class AeroForm
                     myLibImage.grph_FileNumber = i + 1
                     myLibImage.grph_Index = i
                     myLibImage.grph_Type = 2
-                    ' Width is capped at the value read from the device and height at maxImHeight.
-                    ' Larger pictures are cut off at the right and bottom, not scaled.
-                    w = If(frmMain.pbArray(i).BackgroundImage.Width > maxDeviceHeight, maxDeviceHeight, frmMain.pbArray(i).BackgroundImage.Width)
-                    h = If(frmMain.pbArray(i).BackgroundImage.Height > maxImHeight, maxImHeight, frmMain.pbArray(i).BackgroundImage.Height)
+                    ' Height is capped at the height read from the device. Taller pictures are cut
+                    ' off at the bottom, not scaled.
+                    w = frmMain.pbArray(i).BackgroundImage.Width
+                    h = If(frmMain.pbArray(i).BackgroundImage.Height > maxDeviceHeight, maxDeviceHeight, frmMain.pbArray(i).BackgroundImage.Height)
                     myLibImage.grph_Data = makeBitStream(2, w, h, frmMain.pbArray(i).BackgroundImage)
 
                     myLibImage.grph_Width = w
@@ -394,6 +395,7 @@ Public Class AeroForm
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            frmMain.myDEVICE.disconnectDevice_Func()
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
 

@@ -140,6 +140,8 @@ Public Class frmMain
 
             If masterScenarioMMDL = "" Then
                 Me.UseWaitCursor = False
+                Me.Cursor = Cursors.Default
+                ToolStripProgressBar.Visible = Not ToolStripProgressBar.Visible
                 Exit Sub
             End If
 
@@ -186,8 +188,8 @@ Public Class frmMain
 
             Console.WriteLine(masterScenarioMMDL)
             ' Scenario 1 gets the built script and is not activated. Scenario 90 then gets the
-            ' fixed "XC010000" script and is activated. Failures in the connect-and-send part of
-            ' these calls are handled inside them and never reach the Catch below.
+            ' fixed "XC010000" script and is activated. A failure in either call disconnects and
+            ' reaches the Catch below.
             UploadScenarioMMDLtoDDevice(masterScenarioMMDL, myDEVICE, 1, True)
             UploadScenarioMMDLtoDDevice(masterScenarioDDDL, myDEVICE, 90, False)
 
@@ -565,6 +567,7 @@ Public Class frmMain
 
 
         Catch ex As Exception
+            If myFileStream IsNot Nothing Then myFileStream.Close()
 
             Try
                 'open file to read from it
@@ -574,6 +577,7 @@ Public Class frmMain
                 whatToSerialize = serializer.Deserialize(myFileStream)
 
             Catch ex2 As Exception
+                If myFileStream IsNot Nothing Then myFileStream.Close()
                 'If custom font is deleted (it is on some other computer
                 MsgBox(ex.Message)
                 ' When both files fail, the first error is shown and msgCollection, pbArray and
@@ -875,8 +879,8 @@ Public Class frmMain
             Dim NoOfChar As Integer
             NoOfChar = scenarioNewLine.LastIndexOf("[np]")
 
-            If NoOfChar = scenarioNewLine.Length - 12 Then
-                scenarioNewLine = scenarioNewLine.Remove(NoOfChar, 12)
+            If NoOfChar = scenarioNewLine.Length - 4 Then
+                scenarioNewLine = scenarioNewLine.Remove(NoOfChar, 4)
             End If
         Else
 
@@ -1061,7 +1065,7 @@ Public Class frmMain
             theDevice.disconnectDevice_Func()
         Catch
             theDevice.disconnectDevice_Func()
-
+            Throw
         End Try
 
 
@@ -1163,9 +1167,9 @@ Public Class frmMain
             EditMessageDialog.Type = tempMsg.cls_Type
 
 
-            ' Only this type loads four font and scroll entries into the dialog; all others load
-            ' entry 0.
-            If EditMessageDialog.Type = "Text (Up to 4 lines)" Then
+            ' Only the two multi-line types load four font and scroll entries into the dialog; all
+            ' others load entry 0.
+            If EditMessageDialog.Type = "Text (Up to 4 lines)" Or EditMessageDialog.Type = "Graphic and text" Then
                 Dim iLine As Integer
                 For iLine = 0 To 3
                     EditMessageDialog.mFont(iLine) = tempMsg.cls_4LFont(iLine)

@@ -9,11 +9,25 @@ Public Class DeviceTests
         Return display
     End Function
 
-    ''' <summary>Adds two pictures to the library and sends it to the display.</summary>
+    ''' <summary>Listens on a free port of 127.0.0.1, hands each connection to answer and returns the port.</summary>
+    Private Shared Function Device(answer As Action(Of Net.Sockets.NetworkStream)) As Integer
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim accept As New Thread(Sub()
+                                     Do
+                                         answer(listener.AcceptTcpClient().GetStream())
+                                     Loop
+                                 End Sub) With {.IsBackground = True}
+        accept.Start()
+        Return DirectCast(listener.LocalEndpoint, Net.IPEndPoint).Port
+    End Function
+
+    ''' <summary>Adds three pictures to the library, the last 12 by 10, and sends it to the display.</summary>
     Private Shared Sub SendLibrary(main As frmMain)
         LibraryTests.InLibrary(main, Sub(library)
                                          LibraryTests.AddPicture(library, LibraryTests.Picture("grey1.png", 3, 2, 100))
                                          LibraryTests.AddPicture(library, LibraryTests.Picture("grey2.png", 2, 2, 200))
+                                         LibraryTests.AddPicture(library, LibraryTests.Picture("large.png", 12, 10, 50))
                                          library.btnSendDeviceLibrary.PerformClick()
                                      End Sub)
     End Sub
@@ -26,6 +40,7 @@ Public Class DeviceTests
                    Dim display = Connect(main)
                    UI.AddMessage(main, "Text", "Hello", shown:=True)
                    UI.AddMessage(main, "Time", shown:=True)
+                   UI.AddMessage(main, "Date", shown:=False)
                    main.ToolStripButtonUpload.PerformClick()
 
                    Assert.Equal(4, display.Scenarios("01").State)
@@ -83,7 +98,9 @@ Public Class DeviceTests
                    Dim messages = UI.CollectMessages()
                    Dim main = UI.StartMain(fresh:=True)
                    Dim display = Connect(main)
+                   display.HeightUnits = 1
                    SendLibrary(main)
+                   Assert.Equal("type 02, width 12, height 8", display.Graphics("03").Properties)
                    Assert.Equal("type 02, width 3, height 2", display.Graphics("01").Properties)
                    Assert.Equal("646465646565", display.Graphics("01").Data)
                    Assert.Equal("type 02, width 2, height 2", display.Graphics("02").Properties)
@@ -109,6 +126,45 @@ Public Class DeviceTests
                    Assert.Equal({4, 4}, {display.Graphics("01").State, display.Graphics("02").State})
                    Assert.Single(messages)
                    main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ASilentDisplayGivesErrorBoxesAndTheNextSendStillConnects()
+        UI.Run(Sub()
+                   Dim messages = UI.CollectMessages()
+                   Dim main = UI.StartMain(fresh:=True)
+                   Dim silent As New List(Of Net.Sockets.NetworkStream)
+                   main.ToolStripComboBoxCommunicationType.SelectedIndex = 0
+                   main.ToolStripTextBoxCommunicationSettings.Text = "127.0.0.1:" & Device(AddressOf silent.Add)
+                   UI.AddMessage(main, "Text", "Hello", shown:=True)
+                   main.ToolStripButtonUpload.PerformClick()
+                   SendLibrary(main)
+                   UI.Settle()
+                   Assert.Equal(3, messages.Count)
+                   Assert.Equal("Cannot connect to the device!", messages(1))
+                   Dim display = Connect(main)
+                   LibraryTests.InLibrary(main, Sub(library) library.btnSendDeviceLibrary.PerformClick())
+                   Assert.Equal(4, display.Graphics("01").State)
+                   Assert.Equal(3, messages.Count)
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AReplyThatComesInTwoPiecesIsReadAsSent()
+        UI.Run(Sub()
+                   Dim port = Device(Sub(stream)
+                                         stream.Read(New Byte(99) {}, 0, 100)
+                                         Thread.Sleep(300)
+                                         stream.Write(Text.Encoding.ASCII.GetBytes("AAAAAAAAAA"), 0, 10)
+                                         Thread.Sleep(120)
+                                         stream.Write(Text.Encoding.ASCII.GetBytes("BB"), 0, 2)
+                                     End Sub)
+                   Dim link As New clsDevice With {.ConnectionType = "Ethernet", .IPAddress = "127.0.0.1", .IPPortNumber = CStr(port)}
+                   Assert.True(link.connectDevice_Func())
+                   Assert.Equal("AAAAAAAAAABB", link.readFromDevice("F%", 200))
+                   link.disconnectDevice_Func()
                End Sub)
     End Sub
 
