@@ -78,7 +78,7 @@ Public Class frmAddMessage
         ' Checking for edit mode
         If Edit Then
             ' Preloading form data
-            Dim DescParams() As String = Split(Me.Description, "|")
+            Dim DescParams() As String = Split(Me.Description & "|||", "|")
 
             frm4Lines.line1Text = DescParams(0)
             frm4Lines.line2Text = DescParams(1)

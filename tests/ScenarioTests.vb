@@ -91,6 +91,17 @@ Public Class ScenarioTests
                    doubleClick.Invoke(main.DataGridViewMessages, {New DataGridViewCellMouseEventArgs(0, 1, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))})
                    Assert.Equal(True, main.DataGridViewMessages.Rows(1).Cells(0).Value)
                    Assert.Equal(2, main.DataGridViewMessages.Rows.Count)
+
+                   main.DataGridViewMessages.CurrentCell = main.DataGridViewMessages.Rows(0).Cells(2)
+                   UI.AddMessage(main.btnEdit, Sub(dialog)
+                                                   dialog.combKind.SelectedItem = "Text (Up to 4 lines)"
+                                                   UI.WhenShown(Of frm2Lines)(Sub(lines)
+                                                                                  shownLine1 = lines.TextBoxLine1.Text
+                                                                                  lines.btnOk.PerformClick()
+                                                                              End Sub)
+                                                   dialog.btn4Lines.PerformClick()
+                                               End Sub)
+                   Assert.Equal("Changed", shownLine1)
                    main.Close()
                End Sub)
     End Sub
