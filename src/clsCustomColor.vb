@@ -23,6 +23,7 @@ Public Class clsCustomColor
             customColor = Color.FromArgb(255, R, G, B)
         Catch ex As Exception
             MsgBox("ERROR", MsgBoxStyle.Critical)
+            Throw
         End Try
     End Sub
 

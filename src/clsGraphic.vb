@@ -59,7 +59,7 @@
                     ' Short data is padded with "0" (background) only at zoom 1. At higher zoom,
                     ' running out of data stops the drawing.
                     If noData.Length < bm.Height * bm.Width And zoom = 1 Then
-                        For cntr As Short = noData.Length To bm.Height * bm.Width
+                        For cntr As Integer = noData.Length To bm.Height * bm.Width
                             noData &= "0"
                         Next
                     End If
@@ -129,7 +129,7 @@
                         zoomCorrection = 1
                     End If
                     If noData.Length < bm.Height * bm.Width * 2 And zoom = 1 Then
-                        For cntr As Short = noData.Length To bm.Height * bm.Width
+                        For cntr As Integer = noData.Length To bm.Height * bm.Width * 2
                             noData &= "0"
                         Next
                     End If
@@ -193,7 +193,7 @@
                         zoomCorrection = 1
                     End If
                     If noData.Length < bm.Height * bm.Width * 2 And zoom = 1 Then
-                        For cntr As Short = noData.Length To bm.Height * bm.Width
+                        For cntr As Integer = noData.Length To bm.Height * bm.Width * 2
                             noData &= "0"
                         Next
                     End If

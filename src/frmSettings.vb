@@ -129,7 +129,7 @@ Public Class frmSettings
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         frmMain.myDEVICE.Address = savAddress
 
@@ -256,7 +256,7 @@ Public Class frmSettings
             Thread.Sleep(2000)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         frmMain.myDEVICE.Address = savAddress
         Try
@@ -286,7 +286,7 @@ Public Class frmSettings
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         frmMain.myDEVICE.Address = savAddress
         Try
