@@ -1,7 +1,7 @@
 Public Class LibraryTests
     ''' <summary>Writes a small picture file for the library and returns its path.</summary>
     Public Shared Function Picture(name As String, width As Integer, height As Integer, grey As Integer) As String
-        Dim file As String = Path.Combine(Path.GetTempPath(), name)
+        Dim file As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "MoniTicker.Tests")).FullName, name)
         Using image As New Bitmap(width, height)
             For x As Integer = 0 To width - 1
                 For y As Integer = 0 To height - 1
@@ -24,6 +24,8 @@ Public Class LibraryTests
     End Sub
 
     Public Shared Sub AddPicture(library As AeroForm, file As String)
+        ' The dialog opens in the pictures' own folder, which holds no .bmp for it to list.
+        library.OpenFileDialog1.InitialDirectory = Path.GetDirectoryName(file)
         UI.WhenFileDialog(library.OpenFileDialog1, file)
         library.btnAdd.PerformClick()
     End Sub
