@@ -129,8 +129,9 @@ Public Class frmMain
             Application.DoEvents()
 
             ToolStripProgressBar.Value = ToolStripProgressBar.Minimum
-            ' Visibility is toggled, not set. The designer starts the bar hidden, and the
-            ' device-check failure, the success path and the Catch each toggle it back once.
+            ' Visibility is toggled, not set. The designer starts the bar hidden, and the empty
+            ' script, the device-check failure, the success path and the Catch each toggle it back
+            ' once.
             ToolStripProgressBar.Visible = Not ToolStripProgressBar.Visible
 
             Dim masterScenarioMMDL As String

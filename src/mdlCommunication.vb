@@ -970,7 +970,7 @@ Q1DG:
                         data = StringToByteArray(Q2strFrame)
                         retries = 10
 Q3F:
-                        'Status 3 is asked for again, ten times at most
+                        'While the device answers status 3, the status is asked ten times at most
                         retries -= 1
                         If retries < 0 Then Throw New Exception("Status did not change to VALID(4)")
                         retriesForEthernet = 2
