@@ -71,11 +71,11 @@ Public Class frmSettings
         'READ AND DISPLAY CURRENT SIGNS SETTINGS
         '-------------------------------------------------------------------------------------
         Try
-            ' Errors while reading the sign are swallowed so the form still opens with Manual
-            ' checked and the designer's trackbar values.
+            ' Errors while reading the sign close the link and are swallowed, so the form still
+            ' opens with Manual checked and the designer's trackbar values.
             Call btnRefresh_Click(sender, e)
         Catch ex As Exception
-
+            frmMain.myDEVICE.disconnectDevice_Func()
         End Try
     End Sub
 #End Region

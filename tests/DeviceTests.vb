@@ -140,6 +140,8 @@ Public Class DeviceTests
                    UI.AddMessage(main, "Text", "Hello", shown:=True)
                    main.ToolStripButtonUpload.PerformClick()
                    SendLibrary(main)
+                   UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
+                   main.ToolStripButton1.PerformClick()
                    UI.Settle()
                    Assert.Equal(3, messages.Count)
                    Assert.Equal("Cannot connect to the device!", messages(1))
