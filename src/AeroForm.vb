@@ -15,7 +15,6 @@ Public Class AeroForm
     Const OutOfBounds As String = "You have exceeded the limit of the pictures memory."
 
 
-    Private maxImHeight As UInt16 = 32
 
     Private Sub AeroForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' After closing, frmMain's arrays refer to this form's own picture boxes and labels.
