@@ -9,6 +9,12 @@ Public Class DeviceTests
         Return display
     End Function
 
+    ''' <summary>Opens the Settings dialog, which reads the display, and closes it.</summary>
+    Private Shared Sub OpenAndCloseSettings(main As frmMain)
+        UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
+        main.ToolStripButton1.PerformClick()
+    End Sub
+
     ''' <summary>Listens on a free port of 127.0.0.1, hands each connection to answer and returns the port.</summary>
     Private Shared Function Device(answer As Action(Of Net.Sockets.NetworkStream)) As Integer
         Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
@@ -119,8 +125,7 @@ Public Class DeviceTests
                    Dim display = Connect(main)
                    UI.AddMessage(main, "Text", "Hello", shown:=True)
                    main.ToolStripButtonUpload.PerformClick()
-                   UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
-                   main.ToolStripButton1.PerformClick()
+                   OpenAndCloseSettings(main)
                    SendLibrary(main)
                    Assert.Equal(4, display.Scenarios("01").State)
                    Assert.Equal({4, 4}, {display.Graphics("01").State, display.Graphics("02").State})
@@ -140,8 +145,7 @@ Public Class DeviceTests
                    UI.AddMessage(main, "Text", "Hello", shown:=True)
                    main.ToolStripButtonUpload.PerformClick()
                    SendLibrary(main)
-                   UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
-                   main.ToolStripButton1.PerformClick()
+                   OpenAndCloseSettings(main)
                    UI.Settle()
                    Assert.Equal(3, messages.Count)
                    Assert.Equal("Cannot connect to the device!", messages(1))
@@ -178,8 +182,7 @@ Public Class DeviceTests
                    main.ToolStripComboBoxCommunicationType.Text = ""
                    UI.AddMessage(main, "Text", "Hello", shown:=True)
                    main.ToolStripButtonUpload.PerformClick()
-                   UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
-                   main.ToolStripButton1.PerformClick()
+                   OpenAndCloseSettings(main)
                    UI.Settle()
                    Assert.Equal({"Select device to connect!", "Select device to connect!"}, messages.Select(Function(m) m.Trim()))
                    main.Close()
