@@ -435,7 +435,7 @@ Public Class AeroForm
                         ' The gray level is the mean of R, G and B, rounded to a whole number in
                         ' 0..255. For example, 100, 100 and 101 give 301 / 3 = 100.33, which is
                         ' stored as 100 and emitted as "01100100".
-                        val = (CInt(clr.R.ToString) + CInt(clr.G.ToString) + CInt(clr.B.ToString)) / 3
+                        val = (CInt(clr.R) + CInt(clr.G) + CInt(clr.B)) / 3
                         myString = myString + DecToBin(val, 8)
                         GraphicType = 2
                 End Select
@@ -449,19 +449,19 @@ Public Class AeroForm
         For i = 0 To myString.Length - 1 Step 4
 
             Try
-                bytevalue = CInt("&H" & myString(i).ToString) * 8 + CInt("&H" & myString(i + 1).ToString) * 4 + CInt("&H" & myString(i + 2).ToString) * 2 + CInt("&H" & myString(i + 3).ToString)
+                bytevalue = CInt("&H" & myString(i)) * 8 + CInt("&H" & myString(i + 1)) * 4 + CInt("&H" & myString(i + 2)) * 2 + CInt("&H" & myString(i + 3))
                 str = str + Hex(bytevalue)
             Catch ex As Exception
                 ' Reached only when fewer than four digits remain. The index past the end throws,
                 ' and each shorter sum treats the missing low bits as zero.
                 Try
-                    str = str & Hex(CInt("&H" & myString(i).ToString) * 8 + CInt("&H" & myString(i + 1).ToString) * 4 + CInt("&H" & myString(i + 2).ToString) * 2)
+                    str = str & Hex(CInt("&H" & myString(i)) * 8 + CInt("&H" & myString(i + 1)) * 4 + CInt("&H" & myString(i + 2)) * 2)
                 Catch ex2 As Exception
                     Try
-                        str = str & Hex(CInt("&H" & myString(i).ToString) * 8 + CInt("&H" & myString(i + 1).ToString) * 4)
+                        str = str & Hex(CInt("&H" & myString(i)) * 8 + CInt("&H" & myString(i + 1)) * 4)
                     Catch ex3 As Exception
                         Try
-                            str = str & Hex(CInt("&H" & myString(i).ToString) * 8)
+                            str = str & Hex(CInt("&H" & myString(i)) * 8)
                         Catch ex4 As Exception
                             If grType = 1 Then
                                 str = str & "0"

@@ -31,7 +31,7 @@ Public Class clsCommand
                         ' Full blocks before the last: 450 chars gives Floor(449 / 200) = 2 full
                         ' blocks, then a 50-char tail. An empty field gives -1 and is sent as one
                         ' block.
-                        recl = CDbl(Decimal.Floor((lengthCount.ToString - 1) / 200))
+                        recl = CDbl(Decimal.Floor((lengthCount - 1) / 200))
                         If recl <= 0 Then
                             recl = 0
                             BlockNumber = CInt(recl)
@@ -64,7 +64,7 @@ Public Class clsCommand
                 lengthCount = DataField.Length
                 ' Same splitting with 400-char blocks. The file path and a space replace memory
                 ' type and file number, and no range checks apply.
-                recl = CDbl(Decimal.Floor((lengthCount.ToString - 1) / 400))
+                recl = CDbl(Decimal.Floor((lengthCount - 1) / 400))
                 If recl <= 0 Then
                     recl = 0
                     BlockNumber = CInt(recl)
@@ -232,7 +232,7 @@ Public Class clsCommand
     ''' </summary>
     Public Function convHex(ByVal val As String, dig As Integer) As String
         Try
-            While val.Length.ToString < dig
+            While val.Length < dig
                 val = "0" & val
             End While
             convHex = val

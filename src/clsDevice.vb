@@ -3,40 +3,40 @@ Public Class clsDevice
     ''' <summary>
     ''' Settings are kept as text and converted where they are used.
     ''' </summary>
-    Public DeviceType As String = New String("All [Z]")
-    Public Description As String = New String("")
-    Public PortNumber As String = New String("1")
-    Public BaudRate As String = New String("9600")
-    Public DataBits As String = New String("8")
-    Public StopBits As String = New String("1")
-    Public Parity As String = New String("None")
-    Public Timeout As String = New String("1000")
-    Public SecondaryTimeout As String = New String("50")
-    Public Address As String = New String("00")
+    Public DeviceType As String = "All [Z]"
+    Public Description As String = ""
+    Public PortNumber As String = "1"
+    Public BaudRate As String = "9600"
+    Public DataBits As String = "8"
+    Public StopBits As String = "1"
+    Public Parity As String = "None"
+    Public Timeout As String = "1000"
+    Public SecondaryTimeout As String = "50"
+    Public Address As String = "00"
     Public TelephoneNumber As String
 
-    Public InitCommand As String = New String("")
-    Public DialCommand As String = New String("")
-    Public ConnectResponse As String = New String("CONNECT")
-    Public HangupCommand As String = New String("")
-    Public EscapeSequence As String = New String("")
+    Public InitCommand As String = ""
+    Public DialCommand As String = ""
+    Public ConnectResponse As String = "CONNECT"
+    Public HangupCommand As String = ""
+    Public EscapeSequence As String = ""
     ' +++ at
-    Public ConnectTimeout As String = New String("")
+    Public ConnectTimeout As String = ""
     ' sec
-    Public ConnectRetries As String = New String("")
+    Public ConnectRetries As String = ""
     ' nos
-    Public ResponseTimeout As String = New String("")
+    Public ResponseTimeout As String = ""
     ' 1/10 sec
-    Public ResponseRetries As String = New String("")
+    Public ResponseRetries As String = ""
     ' nos
-    Public EscapeTimeout As String = New String("")
+    Public EscapeTimeout As String = ""
     ' sec/num
-    Public EscapeSpacing As String = New String("")
+    Public EscapeSpacing As String = ""
     ' sec
-    Public IPAddress As String = New String("0.0.0.0")
-    Public IPPortNumber As String = New String("80")
-    Public IPTimeout As String = New String("4000")
-    Public IPRetries As String = New String("")
+    Public IPAddress As String = "0.0.0.0"
+    Public IPPortNumber As String = "80"
+    Public IPTimeout As String = "4000"
+    Public IPRetries As String = ""
 
     Public myNetStream As Net.Sockets.NetworkStream
     Private Buffer() As Byte
@@ -152,7 +152,7 @@ Public Class clsDevice
         checkSum = calcCheckSum(command & pathAndFilename)
         ' The frame is SOH, "Z", a two-character address, STX, the command and path, ETX, a
         ' four-digit checksum, then EOT. The checksum covers only the command and path text.
-        packet = New String(Chr(1) & "Z" & convHex(Hex(Address), 2) & Chr(2) & command & pathAndFilename & Chr(3) & convHex(checkSum, 4) & Chr(4))
+        packet = Chr(1) & "Z" & convHex(Hex(Address), 2) & Chr(2) & command & pathAndFilename & Chr(3) & convHex(checkSum, 4) & Chr(4)
         totalRead = ""
         delayStr = ""
         endFound = False
@@ -264,7 +264,6 @@ Public Class clsDevice
         Dim MainCount As Integer
         Dim i As Integer
         Dim FinishedFlag As Boolean
-        Dim t As String
 
         'Elements of original function
         Dim packet, totalRead As String
@@ -287,7 +286,7 @@ Public Class clsDevice
             checkSum = calcCheckSum(command & pathAndFilename & " " & convHex(Hex(blockNum), 4))
             ' The block number goes after a space as four hex digits and is part of the
             ' checksummed text, so block 26 sends " 001A".
-            packet = New String(Chr(1) & "Z" & convHex(Hex(Address), 2) & Chr(2) & command & pathAndFilename & " " & convHex(Hex(blockNum), 4) & Chr(3) & convHex(checkSum, 4) & Chr(4))
+            packet = Chr(1) & "Z" & convHex(Hex(Address), 2) & Chr(2) & command & pathAndFilename & " " & convHex(Hex(blockNum), 4) & Chr(3) & convHex(checkSum, 4) & Chr(4)
 
             Select Case ConnectionType
                 Case "CommPort"
@@ -384,8 +383,7 @@ Public Class clsDevice
                         ' read so far and returns an empty string.
                         FinishedFlag = True
                         MsgBox(ex.Message)
-                        t = ""
-                        Return t
+                        Return ""
                     End Try
             End Select
             Application.DoEvents()
@@ -403,7 +401,7 @@ Public Class clsDevice
 
     Public Function readFromDevice(ByVal AskPacket As String, Optional ByVal delay As Integer = 200) As String
         Dim tStr As String
-        tStr = New String("")
+        tStr = ""
         Dim i As Integer
         Dim delayCount As Integer
         Dim buffRead As Char
@@ -495,7 +493,7 @@ Public Class clsDevice
     Public Function readFromDevice(ByVal AskPacket() As Byte, Optional ByVal delay As Integer = 200) As String
         Dim tStr As String
 
-        tStr = New String("")
+        tStr = ""
         Dim buffRead As Char
         Dim delayCount As Integer
         Dim i As Integer
@@ -597,10 +595,9 @@ Public Class clsDevice
             For i1 = 0 To x.Length - 1
                 CheckSum = CheckSum + bByteTmp(i1)
             Next
-            ' Hex(2) and Hex(3) give "2" and "3", which are added here as numbers, so the sum
-            ' gains 5, the codes of the STX and ETX bytes that frame the text. For "RN" that is
-            ' &H52 + &H4E + 5 = &HA5, returned as "A5".
-            CheckSum = CheckSum + Hex(2) + Hex(3)
+            ' The sum gains 2 and 3, the codes of the STX and ETX bytes that frame the text. For
+            ' "RN" that is &H52 + &H4E + 5 = &HA5, returned as "A5".
+            CheckSum = CheckSum + 2 + 3
             ' Hex returns uppercase digits with no padding, so callers pad the result to four
             ' characters with convHex.
             Return Hex(CheckSum)
@@ -614,7 +611,7 @@ Public Class clsDevice
         Try
             ' This pads with leading zeros up to dig characters, so convHex("A5", 4) gives "00A5".
             ' Longer values come back unchanged, not cut.
-            Do While (val.Length.ToString) < dig
+            Do While val.Length < dig
                 val = "0" & val
             Loop
             Return val

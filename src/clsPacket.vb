@@ -26,7 +26,7 @@ Public Class clsPacket
             CommandData = New clsCommand
             TypeCode = typeCd
             AddressField = AddressFld
-            Dim str As String = New String("")
+            Dim str As String = ""
             Dim cnt As Integer
 
             CommandData.DataField = dataField
@@ -36,8 +36,7 @@ Public Class clsPacket
             CommandData.filePath = path
 
 
-            Dim CommandPacket As New ArrayList
-            CommandPacket = CommandData.cmdWrite
+            Dim CommandPacket As ArrayList = CommandData.cmdWrite
 
             For cnt = 0 To CommandPacket.Count - 1
                 ' The checksum covers only the command text, not the type code or the address.
@@ -66,9 +65,7 @@ Public Class clsPacket
             ' cmdRead is called once for the checksum and again for the frame, so both calls must
             ' return the same text or the checksum will not match.
             Checksum = calcCheckSum(CommandData.cmdRead(messageNo))
-            Dim str As String
-            str = SOH & TypeCode & CommandData.convHex(Hex(AddressFld), 2) & STX & CommandData.cmdRead(messageNo) & ETX & CommandData.convHex(Checksum, 4) & EOT
-            Return str
+            Return SOH & TypeCode & CommandData.convHex(Hex(AddressFld), 2) & STX & CommandData.cmdRead(messageNo) & ETX & CommandData.convHex(Checksum, 4) & EOT
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error Code:C0020x0")
         End Try
@@ -91,9 +88,7 @@ Public Class clsPacket
             ' The same rule applies to cmdSet: the frame carries the text of a second call made
             ' with the same arguments.
             Checksum = calcCheckSum(CommandData.cmdSet(setStatus, actPriority, actTime, actCRC))
-            Dim str As String
-            str = SOH & TypeCode & CommandData.convHex(Hex(AddressFld), 2) & STX & CommandData.cmdSet(setStatus, actPriority, actTime, actCRC) & ETX & CommandData.convHex(Checksum, 4) & EOT
-            Return str
+            Return SOH & TypeCode & CommandData.convHex(Hex(AddressFld), 2) & STX & CommandData.cmdSet(setStatus, actPriority, actTime, actCRC) & ETX & CommandData.convHex(Checksum, 4) & EOT
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error Code:C0021x0")
         End Try
@@ -116,9 +111,7 @@ Public Class clsPacket
             ' The same rule applies to cmdGet: the checksum and the frame come from two separate
             ' calls.
             Checksum = calcCheckSum(CommandData.cmdGet(messageNo))
-            Dim str As String
-            str = SOH & TypeCode & CommandData.convHex(Hex(AddressFld), 2) & STX & CommandData.cmdGet(messageNo) & ETX & CommandData.convHex(Checksum, 4) & EOT
-            Return str
+            Return SOH & TypeCode & CommandData.convHex(Hex(AddressFld), 2) & STX & CommandData.cmdGet(messageNo) & ETX & CommandData.convHex(Checksum, 4) & EOT
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error Code:C0022x0")
         End Try
@@ -135,7 +128,6 @@ Public Class clsPacket
         'Each is replaced by their HEX counterparts then added separately to the
         'addition of all the other values
 
-        Dim CheckChar As Char
         Dim Total As Integer
 
         Try
@@ -163,8 +155,7 @@ Public Class clsPacket
             For i = 0 To x.Length - 1
                 Total = Total + byts(i)
             Next
-            'STX = &H2 and ETX = &H3
-            Total = Total + Hex(&H2) + Hex(&H3)
+            Total = Total + AscW(STX) + AscW(ETX)
 
             Return Hex(Total)
         Catch ex As Exception

@@ -435,7 +435,7 @@ Public Class frmMain
     Private Sub btnMoveUp_Click(sender As System.Object, e As System.EventArgs) Handles btnMoveUp.Click
 
         Try
-            Dim tempMsg As New clsMessage
+            Dim tempMsg As clsMessage
             Dim rowNum As Integer
 
             'get row no of selected row
@@ -475,7 +475,7 @@ Public Class frmMain
     Private Sub btnMoveDown_Click(sender As System.Object, e As System.EventArgs) Handles btnMoveDown.Click
 
         Try
-            Dim tempMsg As New clsMessage
+            Dim tempMsg As clsMessage
             Dim rowNum As Integer
 
             'get row no of selected row
@@ -716,11 +716,11 @@ Public Class frmMain
                             ' A "[fo0]" line is 8 high and any other non-empty font is 16 high. A
                             ' line with an empty font gets no height value.
                             If lFont(sCaret) = "[fo0]" Then
-                                gLine(sCaret) = Convert.ToString(8)
+                                gLine(sCaret) = "8"
 
                             ElseIf lFont(sCaret) <> "" Then
 
-                                gLine(sCaret) = Convert.ToString(16)
+                                gLine(sCaret) = "16"
 
                             End If
 
@@ -920,15 +920,15 @@ Public Class frmMain
         ' Every command is framed as Chr(1), "Z", the address, Chr(2), the command, then Chr(4).
         ' The scenario number is two hex digits, so msgNo 1 gives "SSC016" and msgNo 90 gives
         ' "SSC5A6".
-        strCreateScen = New String(Chr(1) & "Z" & theDevice.Address & (Chr(2) & "SSC" & (convHex(Hex(msgNo), 2) & ("6" & Chr(4)))))
-        strGetScenarioStatus = New String(Chr(1) & "Z" & theDevice.Address & (Chr(2) & "SSC" & (convHex(Hex(msgNo), 2) & ("7" & Chr(4)))))
+        strCreateScen = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SSC" & convHex(Hex(msgNo), 2) & "6" & Chr(4)
+        strGetScenarioStatus = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SSC" & convHex(Hex(msgNo), 2) & "7" & Chr(4)
         ' Suffix 6 on SSC creates the scenario and suffix 7 is sent once loading is complete. GSC
         ' reads back the scenario state.
-        strGetScenarioStatDefinition = New String(Chr(1) & "Z" & theDevice.Address & (Chr(2) & "GSC" & (convHex(Hex(msgNo), 2) & (Chr(4)))))
-        strActivateScen = New String(Chr(1) & "Z" & theDevice.Address & (Chr(2) & "SAC" & (convHex(Hex(msgNo), 2) & (Chr(4)))))
-        strSetScenarioStatModifying = New String(Chr(1) & "Z" & theDevice.Address & (Chr(2) & "SP" & (Chr(4)))) '-----------NO NEED
-        strSetScenarioStatValidating = New String(Chr(1) & "Z" & theDevice.Address & (Chr(2) & "GP" & (Chr(4))))
-        strGetValidScenarioStatus = New String(Chr(1) & "Z" & theDevice.Address & (Chr(2) & "FC" & (Chr(4))))
+        strGetScenarioStatDefinition = Chr(1) & "Z" & theDevice.Address & Chr(2) & "GSC" & convHex(Hex(msgNo), 2) & Chr(4)
+        strActivateScen = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SAC" & convHex(Hex(msgNo), 2) & Chr(4)
+        strSetScenarioStatModifying = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SP" & Chr(4) '-----------NO NEED
+        strSetScenarioStatValidating = Chr(1) & "Z" & theDevice.Address & Chr(2) & "GP" & Chr(4)
+        strGetValidScenarioStatus = Chr(1) & "Z" & theDevice.Address & Chr(2) & "FC" & Chr(4)
 
         ToolStripProgressBar.Value = CInt(ToolStripProgressBar.Maximum / 8) * 1
 
@@ -950,8 +950,6 @@ Public Class frmMain
 
             '5. Get size of buffer
             Dim myPacket As New clsPacket
-            sMessage = ""
-
             sMessage = theDevice.readFromDevice(strGetValidScenarioStatus, 200)
 
             ' The reply's two hex digits after the first comma, times 8, give the size written
@@ -999,7 +997,7 @@ Public Class frmMain
                 ToolStripProgressBar.Value = CInt(ToolStripProgressBar.Maximum / 8) * 4
 
                 'Take the next message from the buffer
-                Dim SBufferOldOrg As String = New String("")
+                Dim SBufferOldOrg As String = ""
                 ' Every frame in the buffer must end with Chr(4). The loop only shrinks the buffer
                 ' when it finds one, and it sends each frame, including its Chr(4), followed by
                 ' the GP request.
@@ -1037,12 +1035,7 @@ Public Class frmMain
             'Step 8: Get scenario status (until you get VALIDATING)"SSC3<SID>4"
             Do
                 sMessage = theDevice.readFromDevice(strGetScenarioStatDefinition, 200)
-                If sMessage.IndexOf("SSC" + convHex(Hex(msgNo), 2) + "3") > 0 Then
-                Else
-
-                    Exit Do
-
-                End If
+                If Not sMessage.IndexOf("SSC" + convHex(Hex(msgNo), 2) + "3") > 0 Then Exit Do
 
                 'wait for some time to device not to answer, not to wait for timeout
                 Thread.Sleep(300)
@@ -1053,10 +1046,7 @@ Public Class frmMain
                 Throw New System.Exception("Message Not VALID(4): " & mmdl)
             End If
 
-            If byPassActivation Then
-
-            Else
-
+            If Not byPassActivation Then
                 'Step 9: This is ACTIVATE - activating scenario
                 'Increase progress bar
                 ToolStripProgressBar.Value = CInt(ToolStripProgressBar.Maximum / 8) * 7
@@ -1089,7 +1079,7 @@ Public Class frmMain
 
         Try
 
-            While CStr(val.Length.ToString) < dig
+            While val.Length < dig
                 val = "0" & val
             End While
 

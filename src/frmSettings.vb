@@ -96,8 +96,8 @@ Public Class frmSettings
             ' after the Try.
             frmMain.myDEVICE.Address = frmMain.myDEVICE.convHex(Hex(CInt("&H" + frmMain.myDEVICE.Address)), 2)
             cmdSave = Chr(1) + "Z" + frmMain.myDEVICE.Address + Chr(2) + "ES3" + Chr(4)
-            cmd = New String("")
-            cmdAuto = New String("")
+            cmd = ""
+            cmdAuto = ""
 
             If RadioButtonManual.Checked Then
                 ' Manual level 12 gives payload "E%0C,00".
@@ -212,7 +212,7 @@ Public Class frmSettings
     ''' </summary>
     Function convHex(ByVal val As String, ByVal dig As Integer) As String
         Try
-            Do Until CStr(val.Length.ToString) >= dig
+            Do Until val.Length >= dig
                 val = "0" + val
             Loop
             Return val
@@ -244,7 +244,7 @@ Public Class frmSettings
         Try
 
             frmMain.myDEVICE.Address = frmMain.myDEVICE.convHex(Hex(CInt("&H" + frmMain.myDEVICE.Address)), 2)
-            Dim cmd As String = New String("")
+            Dim cmd As String = ""
             ' Each field is zero padded, so 9:05:07 is sent as "SDT090507".
             cmd = Chr(1) + "Z" + frmMain.myDEVICE.Address + Chr(2) + "SDT" + convHex(CStr(DateTime.Now.Hour), 2) + convHex(CStr(DateTime.Now.Minute), 2) + convHex(CStr(DateTime.Now.Second), 2) + Chr(4)
 
@@ -272,7 +272,7 @@ Public Class frmSettings
         Try
 
             frmMain.myDEVICE.Address = frmMain.myDEVICE.convHex(Hex(CInt("&H" + frmMain.myDEVICE.Address)), 2)
-            Dim cmd As String = New String("")
+            Dim cmd As String = ""
             ' convHex only pads, so the year stays four digits. CStr of DayOfWeek yields its
             ' number, 0 for Sunday to 6 for Saturday, unlike the name shown in lblDate.
             cmd = Chr(1) + "Z" + frmMain.myDEVICE.Address + Chr(2) + "SDD" + convHex(CStr(DateTime.Now.Day), 2) + convHex(CStr(DateTime.Now.Month), 2) + convHex(CStr(DateTime.Now.Year), 2) + CStr(DateTime.Now.DayOfWeek) + Chr(4)

@@ -118,7 +118,7 @@ Module mdlCommunication
             'U&A(1), UtD(2), RfD(3), UFtD(4)
             If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Or ComScen = "RfD" Then
                 'Δημιουργία frame για upload (Sending to Device)(S) 
-                strFrame = New String("")
+                strFrame = ""
 
                 Select Case type
 
@@ -154,7 +154,7 @@ Module mdlCommunication
 
             'Δημιουργία frame για vote
             If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Then
-                QstrFrame = New String("")
+                QstrFrame = ""
 
                 Select Case type
 
@@ -263,21 +263,21 @@ Q1:
                 'Έλεγχος για αλλαγή σε MODIFYING(2) περνώντας το vote response
 
                 If ComScen = "UGtD" Then
-                    chkResp = CType(tmpSTR, String).IndexOf("Ss" & CType(memoryType, String) & "0" & Hex(MsgNo) & "2")
+                    chkResp = tmpSTR.IndexOf("Ss" & memoryType & "0" & Hex(MsgNo) & "2")
                     If chkResp < 0 Then
-                        chkResp = CType(tmpSTR, String).IndexOf("Ss" & memoryType & Hex(MsgNo) & "2")
+                        chkResp = tmpSTR.IndexOf("Ss" & memoryType & Hex(MsgNo) & "2")
                     End If
                 Else
                     If ComScen = "RfD" Then
-                        chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & "0" & Hex(MsgNo) & "2")
+                        chkResp = tmpSTR.IndexOf("SS" & memoryType & "0" & Hex(MsgNo) & "2")
                         If chkResp < 0 Then
-                            chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & Hex(MsgNo) & "2")
+                            chkResp = tmpSTR.IndexOf("SS" & memoryType & Hex(MsgNo) & "2")
                         End If
                     Else
                         Try
-                            chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & "0" & Hex(MsgNo) & "2")
+                            chkResp = tmpSTR.IndexOf("SS" & memoryType & "0" & Hex(MsgNo) & "2")
                             If chkResp < 0 Then
-                                chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & Hex(MsgNo) & "2")
+                                chkResp = tmpSTR.IndexOf("SS" & memoryType & Hex(MsgNo) & "2")
                             End If
                         Catch ex As Exception
                             MsgBox("Unknown Error. Please try again!", MsgBoxStyle.Exclamation)
@@ -309,8 +309,8 @@ Q1:
             'UfT - Propagate from Master to Slave 
             If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Or ComScen = "UFtD" Then
                 'Δημιουργία frame για update
-                strNT = New String("")
-                strFrame = New String("")
+                strNT = ""
+                strFrame = ""
                 If ComScen = "UGtD" Then
                     strNT = grString
                 Else
@@ -321,20 +321,20 @@ Q1:
                     End If
                 End If
 
-                strFrame1 = New String(Chr(1) & "Z" & convHex(DEV.Address, 2) & Chr(2) & "SP" & Chr(4))
-                QstrFrame = New String(Chr(1) & "Z" & convHex(DEV.Address, 2) & Chr(2) & "GP" & Chr(4))
+                strFrame1 = Chr(1) & "Z" & convHex(DEV.Address, 2) & Chr(2) & "SP" & Chr(4)
+                QstrFrame = Chr(1) & "Z" & convHex(DEV.Address, 2) & Chr(2) & "GP" & Chr(4)
                 Select Case type
                     Case 1
                         If ComScen = "UGtD" Then
                             strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "G", actPriority, actTime, actCRC, grType)
                             m_CommPort.Write(strFrame)
                             Thread.Sleep(strFrame.Length * 2)
-                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(strNT, String), MsgNo, "G"c, memoryType, "")
+                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), strNT, MsgNo, "G"c, memoryType, "")
                             tempGr.grph_Data = strFrame
                         ElseIf ComScen = "UFtD" Then
                             strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), flString, MsgNo, "N"c, memoryType, fPath)
                         Else
-                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(strNT, String), MsgNo, "T"c, memoryType, "")
+                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), strNT, MsgNo, "T"c, memoryType, "")
                         End If
 
                         If ComScen = "UFtD" Or ComScen = "UGtD" Then
@@ -344,7 +344,6 @@ Q1:
                             retries = 5
                             Do While (strFrame.Length() > 0)
                                 'Send file
-                                tmpPkt = New String("")
                                 'Αποστολή ενός Serial Packet και έλεγχος αν περνάει απο τον device
                                 tmpPkt = strFrame.Substring(0, strFrame.IndexOf(Chr(4)) + 1)
 
@@ -382,13 +381,13 @@ Q1:
                             data = StringToByteArray(strFrame)
                             myClient.GetStream.Write(data, 0, data.Length)
                             Thread.Sleep(strFrame.Length * 2)
-                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(strNT, String), MsgNo, "G"c, memoryType, "")
+                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), strNT, MsgNo, "G"c, memoryType, "")
                             tempGr.grph_Data = strFrame
                         Else
                             If ComScen = "UFtD" Then
-                                strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(flString, String), MsgNo, "N"c, memoryType, fPath)
+                                strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), flString, MsgNo, "N"c, memoryType, fPath)
                             Else
-                                strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), CType(strNT, String), MsgNo, "T"c, memoryType, "")
+                                strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), strNT, MsgNo, "T"c, memoryType, "")
                             End If
                         End If
 
@@ -399,7 +398,6 @@ Q1:
                             s1 = 5
                             While (strFrame.Length() > 0)
                                 'Send file
-                                tmp = New String("")
                                 'Αποστολή ενός Serial Packet και έλεγχος αν περνάει απο τον device
                                 tmp = strFrame.Substring(0, strFrame.IndexOf(Chr(4)) + 1)
 
@@ -520,10 +518,10 @@ Q1:
                                         Try
                                             hexNum = convHex(Hex(MsgNo), 2)
                                             tmp = "WTC" & hexNum & "0000"
-                                            i = CType(CType(tmpSTR, String).IndexOf(CType(tmp, String)), Integer)
+                                            i = tmpSTR.IndexOf(tmp)
                                             If i < 0 Then
                                                 tmp = "WTC" & hexNum & "FFFF"
-                                                i = CType(tmpSTR, String).IndexOf(tmp)
+                                                i = tmpSTR.IndexOf(tmp)
                                             End If
                                         Catch Ex2 As Exception
                                             i = -1
@@ -538,7 +536,7 @@ Q1:
                                             If tmpChar = Chr(4) Then
                                                 tmpTxtArr(j1) = tmpSTR
                                                 j1 += 1
-                                                tmpSTR = New String("")
+                                                tmpSTR = ""
                                             End If
 
                                         End If
@@ -546,7 +544,7 @@ Q1:
                                     End If
                                 Loop
 
-                                tmpSTR = New String("")
+                                tmpSTR = ""
                                 'Πέρασμα των εξαγόμενων σημάτων στον Buffer
                                 For j = 0 To tmpTxtArr.Length - 1
                                     If tmpTxtArr(j) Is Nothing Then Exit For
@@ -639,10 +637,10 @@ Q1:
                                         Try
                                             hexNum = convHex(Hex(MsgNo), 2)
                                             tmp = "WGC" & hexNum & "0000"
-                                            i = CType(tmpSTR, String).IndexOf(tmp)
+                                            i = tmpSTR.IndexOf(tmp)
                                             If i < 0 Then
                                                 tmp = "WGC" & hexNum & "FFFF"
-                                                i = CType(tmpSTR, String).IndexOf(tmp)
+                                                i = tmpSTR.IndexOf(tmp)
                                             End If
                                         Catch ex1 As Exception
                                             i = -1
@@ -657,7 +655,7 @@ Q1:
                                                 If tmpChar = Chr(4) Then
                                                     tmpStrArr(j2) = tmpSTR
                                                     j2 += 1
-                                                    tmpSTR = New String("")
+                                                    tmpSTR = ""
                                                 End If
 
                                             End If
@@ -667,7 +665,7 @@ Q1:
 
                                 Loop
 
-                                tmpSTR = New String("")
+                                tmpSTR = ""
                                 'Πέρασμα των εξαγόμενων σημάτων στον Buffer
                                 For j = 0 To tmpStrArr.Length - 1
                                     If tmpStrArr(j) Is Nothing Then Exit For
@@ -708,7 +706,7 @@ Q1F:
                                         For i = 0 To rcvBuf.Length - 1
                                             If rcvBuf(i) > 0 Then
                                                 tmpChar = Chr(rcvBuf(i))
-                                                If rcvBuf(i) = Hex(&H1) Then
+                                                If rcvBuf(i) = 1 Then
                                                     readReady = True
                                                 End If
                                                 If readReady Then
@@ -760,7 +758,7 @@ Q1F:
                                         For i = 0 To rcvBuf.Length - 1
                                             If rcvBuf(i) > 0 Then
                                                 tmpChar = Chr(rcvBuf(i))
-                                                If rcvBuf(i) = Hex(&H1) Then
+                                                If rcvBuf(i) = 1 Then
                                                     readReady = True
                                                 End If
                                                 If readReady Then
@@ -803,7 +801,7 @@ Q1DG:
                                         For i = 0 To rcvBuf.Length - 1
                                             If rcvBuf(i) > 0 Then
                                                 tmpChar = Chr(rcvBuf(i))
-                                                If rcvBuf(i) = Hex(&H1) Then
+                                                If rcvBuf(i) = 1 Then
                                                     readReady = True
                                                 End If
                                                 If readReady Then
@@ -877,7 +875,7 @@ Q1DG:
                                         For i = 0 To grData.Length - 1
                                             If grData(i) > 0 Then
                                                 tmpChar = Chr(grData(i))
-                                                If grData(i) = Hex(&H1) Then
+                                                If grData(i) = 1 Then
                                                     readReady = True
                                                 End If
                                                 If readReady Then
@@ -913,7 +911,7 @@ Q1DG:
             'UF1 - Propagate from Master to Slave 
             If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Then
                 'Δημιουργία frame για update 
-                Q1strFrame = New String("")
+                Q1strFrame = ""
 
                 Select Case type
 
@@ -953,7 +951,7 @@ Q1DG:
             'UF2 - Propagate from Master to Slave 
             If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Then
                 'Δημιουργία frame για update 
-                Q2strFrame = New String("")
+                Q2strFrame = ""
                 Select Case type
 
                     Case 1
@@ -963,9 +961,9 @@ Q1DG:
                     Case 3
                         '(Vote) Λήψη απάντησης απο Ethernet
                         If ComScen = "UGtD" Then
-                            Q2strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, CType("s", String), MsgNo)
+                            Q2strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "s", MsgNo)
                         Else
-                            Q2strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, CType("S", String), MsgNo)
+                            Q2strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "S", MsgNo)
                         End If
                         data = StringToByteArray(Q2strFrame)
                         retries = 10
@@ -1013,12 +1011,12 @@ Q3F1:
 Q3F2:
                         If ComScen = "UGtD" Then
 
-                            chkResp = CType(tmpSTR, String).IndexOf("Ss" & CType(memoryType, String) & "0" & Hex(MsgNo) & "4")
+                            chkResp = tmpSTR.IndexOf("Ss" & memoryType & "0" & Hex(MsgNo) & "4")
                             If chkResp < 0 Then
-                                chkResp = CType(tmpSTR, String).IndexOf("Ss" & memoryType & Hex(MsgNo) & "4")
+                                chkResp = tmpSTR.IndexOf("Ss" & memoryType & Hex(MsgNo) & "4")
                             End If
                             If chkResp < 0 Then
-                                chkResp = CType(tmpSTR, String).IndexOf("Ss" & CType(memoryType, String) & "0" & Hex(MsgNo) & "3")
+                                chkResp = tmpSTR.IndexOf("Ss" & memoryType & "0" & Hex(MsgNo) & "3")
                                 If chkResp > 0 Then
                                     tmpSTR = ""
                                     GoTo Q3F
@@ -1032,12 +1030,12 @@ Q3F2:
                             End If
                         Else
                             'Validate
-                            chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & "0" & Hex(MsgNo) & "4")
+                            chkResp = tmpSTR.IndexOf("SS" & memoryType & "0" & Hex(MsgNo) & "4")
                             If chkResp < 0 Then
                                 chkResp = tmpSTR.IndexOf("SS" & memoryType & Hex(MsgNo) & "4")
                             End If
                             If chkResp < 0 Then
-                                chkResp = CType(tmpSTR, String).IndexOf("SS" & CType(memoryType, String) & "0" & Hex(MsgNo) & "3")
+                                chkResp = tmpSTR.IndexOf("SS" & memoryType & "0" & Hex(MsgNo) & "3")
                                 If chkResp > 0 Then
                                     tmpSTR = ""
                                     GoTo Q3F
@@ -1072,7 +1070,7 @@ Q3F2:
             End If
 
 
-            strFrame = New String("")
+            strFrame = ""
             If ComScen = "U&A" Or ComScen = "SP" Then
                 memT = memoryType
 
@@ -1100,7 +1098,7 @@ Q3F2:
 
 
             If ComScen = "U&A" Or ComScen = "SP" Then
-                q = New String("")
+                q = ""
                 Select Case type
 
                     Case 1
@@ -1132,9 +1130,9 @@ Q3F2:
 
                         Loop
 
-                        chkResp = tmpSTR.IndexOf("SA" & CType(memT, String) & "0" & Hex(MsgNo))
+                        chkResp = tmpSTR.IndexOf("SA" & memT & "0" & Hex(MsgNo))
                         If chkResp < 0 Then
-                            chkResp = tmpSTR.IndexOf("SA" & CType(memT, String) & Hex(MsgNo))
+                            chkResp = tmpSTR.IndexOf("SA" & memT & Hex(MsgNo))
                         End If
 
                     Case 2
@@ -1173,8 +1171,8 @@ Q3F2:
 
                         Loop
 
-                        chkResp = tmpSTR.IndexOf("SA" & CType(memT, String) & "0" & Hex(MsgNo))
-                        If chkResp < 0 Then chkResp = tmpSTR.IndexOf("SA" & CType(memT, String) & Hex(MsgNo))
+                        chkResp = tmpSTR.IndexOf("SA" & memT & "0" & Hex(MsgNo))
+                        If chkResp < 0 Then chkResp = tmpSTR.IndexOf("SA" & memT & Hex(MsgNo))
 
                 End Select
 
@@ -1225,7 +1223,7 @@ Q3F2:
     'Converts a decimal to a hexadecimal, and adds 0's until the size of the integer is digits in length
     Public Function convHex(ByVal val As String, ByVal dig As Integer) As String
         Try
-            While CType(val.Length.ToString(), Double) < CType(dig, Double)
+            While val.Length < dig
                 val = "0" & val
             End While
 
