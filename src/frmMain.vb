@@ -902,16 +902,16 @@ Public Class frmMain
 
     Public Sub UploadScenarioMMDLtoDDevice(ByVal mmdl As String, ByVal theDevice As clsDevice, Optional ByVal msgNo As Integer = 1, Optional ByVal byPassActivation As Boolean = False)
 
-        Dim strGetScenarioStatDefinition As String
+        Dim strGetScenarioStatus As String
 
         Thread.Sleep(500)
 
         Dim strCreateScen As String
         Dim strActivateScen As String
-        Dim strGetScenarioStatus As String
-        Dim strSetScenarioStatModifying As String
         Dim strSetScenarioStatValidating As String
-        Dim strGetValidScenarioStatus As String
+        Dim strResetPacketCount As String
+        Dim strGetPacketCount As String
+        Dim strGetDisplayHeight As String
 
         Dim scenarioSize As Integer
 
@@ -921,14 +921,14 @@ Public Class frmMain
         ' The scenario number is two hex digits, so msgNo 1 gives "SSC016" and msgNo 90 gives
         ' "SSC5A6".
         strCreateScen = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SSC" & convHex(Hex(msgNo), 2) & "6" & Chr(4)
-        strGetScenarioStatus = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SSC" & convHex(Hex(msgNo), 2) & "7" & Chr(4)
+        strSetScenarioStatValidating = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SSC" & convHex(Hex(msgNo), 2) & "7" & Chr(4)
         ' Suffix 6 on SSC creates the scenario and suffix 7 is sent once loading is complete. GSC
         ' reads back the scenario state.
-        strGetScenarioStatDefinition = Chr(1) & "Z" & theDevice.Address & Chr(2) & "GSC" & convHex(Hex(msgNo), 2) & Chr(4)
+        strGetScenarioStatus = Chr(1) & "Z" & theDevice.Address & Chr(2) & "GSC" & convHex(Hex(msgNo), 2) & Chr(4)
         strActivateScen = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SAC" & convHex(Hex(msgNo), 2) & Chr(4)
-        strSetScenarioStatModifying = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SP" & Chr(4) '-----------NO NEED
-        strSetScenarioStatValidating = Chr(1) & "Z" & theDevice.Address & Chr(2) & "GP" & Chr(4)
-        strGetValidScenarioStatus = Chr(1) & "Z" & theDevice.Address & Chr(2) & "FC" & Chr(4)
+        strResetPacketCount = Chr(1) & "Z" & theDevice.Address & Chr(2) & "SP" & Chr(4) '-----------NO NEED
+        strGetPacketCount = Chr(1) & "Z" & theDevice.Address & Chr(2) & "GP" & Chr(4)
+        strGetDisplayHeight = Chr(1) & "Z" & theDevice.Address & Chr(2) & "FC" & Chr(4)
 
         ToolStripProgressBar.Value = CInt(ToolStripProgressBar.Maximum / 8) * 1
 
@@ -950,7 +950,7 @@ Public Class frmMain
 
             '5. Get size of buffer
             Dim myPacket As New clsPacket
-            sMessage = theDevice.readFromDevice(strGetValidScenarioStatus, 200)
+            sMessage = theDevice.readFromDevice(strGetDisplayHeight, 200)
 
             ' The reply's two hex digits after the first comma, times 8, give the size written
             ' into every ^SIZE^ field. A reply holding ",1E" gives 30 * 8 = 240.
@@ -960,10 +960,10 @@ Public Class frmMain
             mmdl = mmdl.Replace("^SIZE^", scenarioSize)
 
             '7. Add message (Load message in device's buffer (MODIFYING scenario)
-            Dim SBufferFosBuffer As String
+            Dim framesToSend As String
             ' The device address is parsed as hex, so "0A" gives 10. The type code is the
             ' second-last character of DeviceType.
-            SBufferFosBuffer = myPacket.FrameCreationW(CInt("&H" + theDevice.Address), _
+            framesToSend = myPacket.FrameCreationW(CInt("&H" + theDevice.Address), _
                                                        CChar(calcTypecd(theDevice.DeviceType)), _
                                                        mmdl, msgNo, "T"c, "C"c, "")
 
@@ -983,7 +983,7 @@ Public Class frmMain
             'Step 4: Get scenario status - from SSC...2
             'if the status of the scenario is MODIFYING then...start loading the messages in it
             'else --------> shoow msg "Not possible to modify!"
-            sMessage = theDevice.readFromDevice(strGetScenarioStatDefinition, 200)
+            sMessage = theDevice.readFromDevice(strGetScenarioStatus, 200)
             ' The test is IndexOf > 0, so a match at the very start of the reply counts as
             ' failure. With msgNo 1 the reply must contain "SSC012" here.
             If Not (sMessage.IndexOf("SSC" + convHex(Hex(msgNo), 2) + "2") > 0) Then
@@ -992,22 +992,21 @@ Public Class frmMain
             End If
 
             'Step 5: Add messages one-by-one
-            While SBufferFosBuffer.Length > 0
+            While framesToSend.Length > 0
                 'Increase progress bar
                 ToolStripProgressBar.Value = CInt(ToolStripProgressBar.Maximum / 8) * 4
 
                 'Take the next message from the buffer
-                Dim SBufferOldOrg As String = ""
                 ' Every frame in the buffer must end with Chr(4). The loop only shrinks the buffer
                 ' when it finds one, and it sends each frame, including its Chr(4), followed by
                 ' the GP request.
-                SBufferOldOrg = SBufferFosBuffer.Substring(0, SBufferFosBuffer.IndexOf(Chr(4)) + 1)
+                Dim nextFrame As String = framesToSend.Substring(0, framesToSend.IndexOf(Chr(4)) + 1)
 
                 'Step 7: Get scenario status stuff
                 Try
                     ' A failed read during loading is ignored, and loading goes on with the next
                     ' frame.
-                    sMessage = theDevice.readFromDevice(SBufferOldOrg + strSetScenarioStatValidating, 200)
+                    sMessage = theDevice.readFromDevice(nextFrame + strGetPacketCount, 200)
                 Catch ex As Exception
                     'If device has performed activation of the next message internally, exception is given - 
                     'ignore it
@@ -1016,7 +1015,7 @@ Public Class frmMain
 
                 Thread.Sleep(100)
                 'get the next message
-                SBufferFosBuffer = SBufferFosBuffer.Remove(0, SBufferFosBuffer.IndexOf(Chr(4)) + 1)
+                framesToSend = framesToSend.Remove(0, framesToSend.IndexOf(Chr(4)) + 1)
 
             End While
 
@@ -1024,7 +1023,7 @@ Public Class frmMain
             ToolStripProgressBar.Value = CInt(ToolStripProgressBar.Maximum / 8) * 5
 
             'When the scenario is completely created, then send the scenario status command (SSC...7)
-            theDevice.writeToDevice(strGetScenarioStatus)
+            theDevice.writeToDevice(strSetScenarioStatValidating)
 
             'wait for some time to device not to answer, not to wait for timeout
             Thread.Sleep(500)
@@ -1034,7 +1033,7 @@ Public Class frmMain
 
             'Step 8: Get scenario status (until you get VALIDATING)"SSC3<SID>4"
             Do
-                sMessage = theDevice.readFromDevice(strGetScenarioStatDefinition, 200)
+                sMessage = theDevice.readFromDevice(strGetScenarioStatus, 200)
                 If Not sMessage.IndexOf("SSC" + convHex(Hex(msgNo), 2) + "3") > 0 Then Exit Do
 
                 'wait for some time to device not to answer, not to wait for timeout
