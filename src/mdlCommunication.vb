@@ -2,7 +2,7 @@ Imports System.Threading
 
 Module mdlCommunication
 
-    Private t As New clsPacket
+    Private myPacket As New clsPacket
     Private DEV As New clsDevice
     Friend oldCommunicationSupport As Boolean = False
 
@@ -38,17 +38,17 @@ Module mdlCommunication
         Dim data() As Byte
         Dim rcvBuf() As Byte = New Byte(4096) {}
 
-        Dim strNT As String
+        Dim dataText As String
         Dim strFrame As String
         Dim memT As Char
-        Dim q As String
-        Dim [tO] As Integer
+        Dim getActiveFrame As String
+        Dim comTimeLeft As Integer
         Dim i As Integer
-        Dim strFrame1 As String
-        Dim egr As Integer
+        Dim resetPacketCountFrame As String
+        Dim netTimeLeft As Integer
         Dim QstrFrame, Q1strFrame, Q2strFrame As String
         Dim Q3strFrame As String
-        Dim fsize As Short
+        Dim comPacketNo As Short
         Dim tmpPkt As String
         Dim tmpTxtArr() As String
         Dim j1 As Long
@@ -57,14 +57,14 @@ Module mdlCommunication
         Dim hexNum As String
         Dim tmp As String
         Dim j As Long
-        Dim pksize As Short
+        Dim idleReads As Short
         Dim tmpStrArr() As String
         Dim j2 As Long
         Dim tmp1 As String
         Dim serBytes As Integer
         Dim grData() As Byte
-        Dim serpacks As Short
-        Dim s1 As Short
+        Dim netPacketNo As Short
+        Dim netRetries As Short
         Dim transmitOk As Boolean
 
         Dim retries As Short
@@ -124,11 +124,11 @@ Module mdlCommunication
 
                     Case 1
                         If ComScen = "UGtD" Then
-                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 7)
+                            strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 7)
                         ElseIf ComScen = "RfD" Then
-                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 8)
+                            strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 8)
                         Else
-                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 6)
+                            strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 6)
                         End If
                         m_CommPort.Write(strFrame)
                         Thread.Sleep(100)
@@ -137,11 +137,11 @@ Module mdlCommunication
 
                     Case 3
                         If ComScen = "UGtD" Then
-                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 7)
+                            strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 7)
                         ElseIf ComScen = "RfD" Then
-                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 8)
+                            strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 8)
                         Else
-                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 6)
+                            strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 6)
                         End If
                         data = StringToByteArray(strFrame)
                         myClient.GetStream.Write(data, 0, data.Length)
@@ -160,9 +160,9 @@ Module mdlCommunication
 
                     Case 1
                         If ComScen = "UGtD" Then
-                            QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "s", MsgNo)
+                            QstrFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "s", MsgNo)
                         Else
-                            QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "S", MsgNo)
+                            QstrFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "S", MsgNo)
                         End If
                         m_CommPort.Write(QstrFrame)
                         'block_poll directly follows send message
@@ -175,9 +175,9 @@ Module mdlCommunication
                     Case 3
                         'Δημιουργία frame για Ethernet
                         If ComScen = "UGtD" Then
-                            QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "s", MsgNo)
+                            QstrFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "s", MsgNo)
                         Else
-                            QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "S", MsgNo)
+                            QstrFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "S", MsgNo)
                         End If
                         retriesForEthernet = 2
 
@@ -195,7 +195,7 @@ Q1:
 
                     Case 1
                         'Ανάγνωση απο COM1
-                        [tO] = CType(DEV.Timeout, Integer)
+                        comTimeLeft = CType(DEV.Timeout, Integer)
                         tmpSTR = "" 'Καθάρισε τον buffer
 
                         Do
@@ -207,9 +207,9 @@ Q1:
 
                             tmpChar = Chr(m_CommPort.InputStream(0))
                             If tmpChar = "" Or tmpChar = Nothing Then
-                                [tO] = [tO] - 100
+                                comTimeLeft = comTimeLeft - 100
                                 Thread.Sleep(100)
-                                If [tO] < 0 Then
+                                If comTimeLeft < 0 Then
                                     MsgBox("Timeout error")
                                     Throw New Exception("Timeout error")
                                 End If
@@ -225,13 +225,13 @@ Q1:
 
                     Case 3
                         '(Get vote) Λήψη frame απο Ethernet
-                        egr = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
+                        netTimeLeft = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
                         Array.Clear(rcvBuf, 0, rcvBuf.Length)
 
                         Do
 
                             Thread.Sleep(100)
-                            egr -= 100
+                            netTimeLeft -= 100
                             If myClient.GetStream.DataAvailable Then
                                 Thread.Sleep(100)
                                 myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
@@ -245,7 +245,7 @@ Q1:
                                 Exit Do
                             Else
                                 'Check for timeout
-                                If egr < 0 Then
+                                If netTimeLeft < 0 Then
                                     If retriesForEthernet > 0 Then
                                         retriesForEthernet -= 1
                                         Array.Clear(rcvBuf, 0, rcvBuf.Length)
@@ -309,10 +309,10 @@ Q1:
             'UfT - Propagate from Master to Slave 
             If ComScen = "U&A" Or ComScen = "UtD" Or ComScen = "UGtD" Or ComScen = "UFtD" Then
                 'Δημιουργία frame για update
-                strNT = ""
+                dataText = ""
                 strFrame = ""
                 If ComScen = "UGtD" Then
-                    strNT = grString
+                    dataText = grString
                 Else
 
                     If ComScen = "UFtD" Then
@@ -321,26 +321,26 @@ Q1:
                     End If
                 End If
 
-                strFrame1 = Chr(1) & "Z" & convHex(DEV.Address, 2) & Chr(2) & "SP" & Chr(4)
+                resetPacketCountFrame = Chr(1) & "Z" & convHex(DEV.Address, 2) & Chr(2) & "SP" & Chr(4)
                 QstrFrame = Chr(1) & "Z" & convHex(DEV.Address, 2) & Chr(2) & "GP" & Chr(4)
                 Select Case type
                     Case 1
                         If ComScen = "UGtD" Then
-                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "G", actPriority, actTime, actCRC, grType)
+                            strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "G", actPriority, actTime, actCRC, grType)
                             m_CommPort.Write(strFrame)
                             Thread.Sleep(strFrame.Length * 2)
-                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), strNT, MsgNo, "G"c, memoryType, "")
+                            strFrame = myPacket.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), dataText, MsgNo, "G"c, memoryType, "")
                             tempGr.grph_Data = strFrame
                         ElseIf ComScen = "UFtD" Then
-                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), flString, MsgNo, "N"c, memoryType, fPath)
+                            strFrame = myPacket.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), flString, MsgNo, "N"c, memoryType, fPath)
                         Else
-                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), strNT, MsgNo, "T"c, memoryType, "")
+                            strFrame = myPacket.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), dataText, MsgNo, "T"c, memoryType, "")
                         End If
 
                         If ComScen = "UFtD" Or ComScen = "UGtD" Then
-                            fsize = 2 'Serial Packet Number
+                            comPacketNo = 2 'Serial Packet Number
                             'Αποστολή του S/P=1 για reset
-                            DEV.writeToDevice(strFrame1)
+                            DEV.writeToDevice(resetPacketCountFrame)
                             retries = 5
                             Do While (strFrame.Length() > 0)
                                 'Send file
@@ -350,16 +350,16 @@ Q1:
                                 Do
                                     tmp = DEV.readFromDevice(tmpPkt & QstrFrame, 500)
 
-                                    If tmp.IndexOf("SP" & DEV.convHex(Hex(fsize), 4)) >= 0 Then
+                                    If tmp.IndexOf("SP" & DEV.convHex(Hex(comPacketNo), 4)) >= 0 Then
                                         'Εξέτασε αν η απάντηση του device περιέχει την αντίστοιχη απαιτούμενη απάντηση
-                                        fsize += 2
+                                        comPacketNo += 2
                                         retries = 5
                                         Exit Do
                                     End If
 
                                     'ReTransmit file
-                                    DEV.writeToDevice(strFrame1)
-                                    fsize = 2 'Serial Packet Number
+                                    DEV.writeToDevice(resetPacketCountFrame)
+                                    comPacketNo = 2 'Serial Packet Number
                                     If retries = 0 Then
                                         Throw New Exception("Could not upload file!")
                                     End If
@@ -377,25 +377,25 @@ Q1:
                     Case 3
                         'Δημιουργία frame για Ethernet
                         If ComScen = "UGtD" Then
-                            strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "G", actPriority, actTime, actCRC, grType)
+                            strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "G", actPriority, actTime, actCRC, grType)
                             data = StringToByteArray(strFrame)
                             myClient.GetStream.Write(data, 0, data.Length)
                             Thread.Sleep(strFrame.Length * 2)
-                            strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), strNT, MsgNo, "G"c, memoryType, "")
+                            strFrame = myPacket.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), dataText, MsgNo, "G"c, memoryType, "")
                             tempGr.grph_Data = strFrame
                         Else
                             If ComScen = "UFtD" Then
-                                strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), flString, MsgNo, "N"c, memoryType, fPath)
+                                strFrame = myPacket.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), flString, MsgNo, "N"c, memoryType, fPath)
                             Else
-                                strFrame = t.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), strNT, MsgNo, "T"c, memoryType, "")
+                                strFrame = myPacket.FrameCreationW(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), dataText, MsgNo, "T"c, memoryType, "")
                             End If
                         End If
 
                         If ComScen = "UFtD" Then
-                            serpacks = 2 'Serial Packet Number
+                            netPacketNo = 2 'Serial Packet Number
                             'Αποστολή του S/P=1 για reset
-                            DEV.writeToDevice(strFrame1)
-                            s1 = 5
+                            DEV.writeToDevice(resetPacketCountFrame)
+                            netRetries = 5
                             While (strFrame.Length() > 0)
                                 'Send file
                                 'Αποστολή ενός Serial Packet και έλεγχος αν περνάει απο τον device
@@ -405,18 +405,18 @@ Q1:
 
                                     tmp1 = DEV.readFromDevice(tmp & QstrFrame, 100)
 
-                                    If tmp1.IndexOf("SP" & DEV.convHex(Hex(serpacks), 4)) >= 0 Then
+                                    If tmp1.IndexOf("SP" & DEV.convHex(Hex(netPacketNo), 4)) >= 0 Then
                                         'Εξέτασε αν η απάντηση του device περιέχει την αντίστοιχη απαιτούμενη απάντηση
-                                        serpacks += 2
-                                        s1 = 5
+                                        netPacketNo += 2
+                                        netRetries = 5
                                         Exit Do
                                     Else
 
-                                        If s1 = 0 Then
+                                        If netRetries = 0 Then
                                             Throw New Exception("Could not upload file!")
                                         End If
                                         Thread.Sleep(100)
-                                        s1 -= 1
+                                        netRetries -= 1
 
                                     End If
 
@@ -447,13 +447,13 @@ Q1:
                         Select Case ComScen
                             Case "DfD"
                                 System.Windows.Forms.Application.DoEvents()
-                                QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "C", MsgNo)
+                                QstrFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "C", MsgNo)
                                 m_CommPort.Write(QstrFrame)
                                 Thread.Sleep(100)
 
                                 'Ανάγνωση απο COM1
                                 retries = 4
-                                [tO] = CType(DEV.Timeout, Integer)
+                                comTimeLeft = CType(DEV.Timeout, Integer)
                                 tmpSTR = "" 'Καθάρισε τον buffer
 
                                 Do
@@ -464,9 +464,9 @@ Q1:
                                     End Try
 
                                     tmpChar = Chr(m_CommPort.InputStream(0))
-                                    [tO] = [tO] - 100
+                                    comTimeLeft = comTimeLeft - 100
                                     If tmpChar = "" Or tmpChar = Nothing Then
-                                        If [tO] < 0 Then
+                                        If comTimeLeft < 0 Then
                                             MsgBox("Timeout error")
                                             Throw New Exception("Timeout error")
                                         End If
@@ -486,12 +486,12 @@ Q1:
                                 frmMain.readData = tmpSTR
 
                                 'λήψη των περιεχομένων και προσθήκη στον readData
-                                Q3strFrame = t.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "T"c, memoryType)
+                                Q3strFrame = myPacket.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "T"c, memoryType)
                                 m_CommPort.Write(Q3strFrame)
                                 Thread.Sleep(100)
 
                                 'Ανάγνωση απο COM1
-                                [tO] = CType(DEV.Timeout, Integer)
+                                comTimeLeft = CType(DEV.Timeout, Integer)
                                 tmpSTR = "" 'Καθάρισε τον buffer
                                 tmpTxtArr = New String(65535) {}
                                 j1 = 0
@@ -505,9 +505,9 @@ Q1:
 
                                     tmpChar = Chr(m_CommPort.InputStream(0))
 
-                                    [tO] = [tO] - 100
+                                    comTimeLeft = comTimeLeft - 100
                                     If tmpChar = "" Or tmpChar = Nothing Then
-                                        If [tO] < 0 Then
+                                        If comTimeLeft < 0 Then
                                             MsgBox("Timeout error")
                                             Throw New Exception("Timeout error")
                                         Else
@@ -540,7 +540,7 @@ Q1:
                                             End If
 
                                         End If
-                                        [tO] = CType(DEV.Timeout, Integer) 'timeout was not restarted
+                                        comTimeLeft = CType(DEV.Timeout, Integer) 'timeout was not restarted
                                     End If
                                 Loop
 
@@ -556,12 +556,12 @@ Q1:
                             Case "DGfD"
                                 System.Windows.Forms.Application.DoEvents()
                                 Thread.Sleep(50)
-                                Q3strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), "C"c, "G", MsgNo)
+                                Q3strFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), "C"c, "G", MsgNo)
                                 m_CommPort.Write(Q3strFrame)
                                 Thread.Sleep(100)
 
                                 'Ανάγνωση απο COM1
-                                [tO] = CType(DEV.Timeout, Integer)
+                                comTimeLeft = CType(DEV.Timeout, Integer)
                                 tmpSTR = "" 'Καθάρισε τον buffer
 
                                 Do
@@ -572,9 +572,9 @@ Q1:
                                     End Try
 
                                     tmpChar = Chr(m_CommPort.InputStream(0))
-                                    [tO] = [tO] - 100
+                                    comTimeLeft = comTimeLeft - 100
                                     If tmpChar = "" Or tmpChar = Nothing Then
-                                        If [tO] < 0 Then
+                                        If comTimeLeft < 0 Then
                                             Throw New Exception("Timeout error")
                                         End If
                                     ElseIf tmpChar = Chr(4) Then
@@ -605,12 +605,12 @@ Q1:
                                 End If
 
                                 'Τώρα ζητά το αρχείο απο το device.
-                                Q3strFrame = t.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "G"c, "C"c) 'Saving file
+                                Q3strFrame = myPacket.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "G"c, "C"c) 'Saving file
                                 m_CommPort.Write(Q3strFrame)
 
                                 'receive the Q message with the data
                                 Thread.Sleep(200)
-                                [tO] = CType(DEV.Timeout, Integer)
+                                comTimeLeft = CType(DEV.Timeout, Integer)
                                 tmpSTR = "" 'Καθάρισε τον buffer
                                 tmpStrArr = New String(65535) {}
                                 j2 = 0
@@ -624,9 +624,9 @@ Q1:
 
                                     tmpChar = Chr(m_CommPort.InputStream(0))
 
-                                    [tO] = [tO] - 100
+                                    comTimeLeft = comTimeLeft - 100
                                     If tmpChar = "" Or tmpChar = Nothing Then
-                                        If [tO] < 0 Then
+                                        If comTimeLeft < 0 Then
                                             MsgBox("Timeout error")
                                             Throw New Exception("Timeout error")
                                         Else
@@ -660,7 +660,7 @@ Q1:
 
                                             End If
                                         End If
-                                        [tO] = CType(DEV.Timeout, Integer)
+                                        comTimeLeft = CType(DEV.Timeout, Integer)
                                     End If
 
                                 Loop
@@ -683,7 +683,7 @@ Q1:
                                 System.Windows.Forms.Application.DoEvents()
                                 Thread.Sleep(50)
                                 retries = 3
-                                QstrFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "C", MsgNo)
+                                QstrFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "C", MsgNo)
                                 data = StringToByteArray(QstrFrame)
 Q1F:
                                 'Αποστολή frame στο Socket
@@ -691,14 +691,14 @@ Q1F:
                                 myClient.GetStream.Write(data, 0, data.Length)
 
                                 'Χρόνος για απάντηση απο το Device.
-                                egr = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
+                                netTimeLeft = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
 
                                 Array.Clear(rcvBuf, 0, rcvBuf.Length)
 
                                 Do
 
                                     Thread.Sleep(100)
-                                    egr -= 100
+                                    netTimeLeft -= 100
                                     If myClient.GetStream.DataAvailable Then
 
                                         Thread.Sleep(100)
@@ -718,7 +718,7 @@ Q1F:
                                         Exit Do
                                     Else
                                         'Check for timeout
-                                        If egr < 0 Then
+                                        If netTimeLeft < 0 Then
                                             If retries > 0 Then
                                                 retries -= 1
                                                 Array.Clear(rcvBuf, 0, rcvBuf.Length)
@@ -728,7 +728,7 @@ Q1F:
                                             End If
                                         Else
                                             Thread.Sleep(200)
-                                            egr -= 200
+                                            netTimeLeft -= 200
                                         End If
                                     End If
                                 Loop
@@ -737,7 +737,7 @@ Q1F:
                                 frmMain.readData = tmpSTR
 
                                 'λήψη των περιεχομένων και προσθήκη στον readData
-                                QstrFrame = t.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "T"c, memoryType)
+                                QstrFrame = myPacket.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "T"c, memoryType)
                                 data = StringToByteArray(QstrFrame)
                                 myClient.GetStream.Write(data, 0, data.Length)
 
@@ -779,7 +779,7 @@ Q1F:
                                 Thread.Sleep(50)
                                 tempGr.grph_Data = ""
 
-                                Q3strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), "C"c, "G", MsgNo)
+                                Q3strFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), "C"c, "G", MsgNo)
                                 data = StringToByteArray(Q3strFrame)
                                 retries = 3
 Q1DG:
@@ -787,14 +787,14 @@ Q1DG:
 
                                 myClient.GetStream.Write(data, 0, data.Length)
                                 'Πρώτα αναμένει μήνυμα ένδειξης για διαθεσιμότητα
-                                egr = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
+                                netTimeLeft = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
                                 tmpSTR = "" 'Καθάρισε τον buffer
                                 Array.Clear(rcvBuf, 0, rcvBuf.Length)
 
                                 Do
 
                                     Thread.Sleep(100)
-                                    egr -= 100
+                                    netTimeLeft -= 100
                                     If myClient.GetStream.DataAvailable Then
                                         Thread.Sleep(100)
                                         myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
@@ -812,7 +812,7 @@ Q1DG:
                                         tmpSTR = str
                                         Exit Do
                                     Else
-                                        If egr < 0 Then
+                                        If netTimeLeft < 0 Then
                                             If retries > 0 Then
                                                 retries -= 1
                                                 Array.Clear(rcvBuf, 0, rcvBuf.Length)
@@ -822,7 +822,7 @@ Q1DG:
                                             End If
                                         Else
                                             Thread.Sleep(200)
-                                            egr -= 200
+                                            netTimeLeft -= 200
                                             Array.Clear(rcvBuf, 0, rcvBuf.Length)
                                         End If
                                     End If
@@ -854,11 +854,11 @@ Q1DG:
                                 'Τώρα ζητά το αρχείο απο το device.
                                 str = ""
 
-                                QstrFrame = t.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "G"c, "C"c) 'Saving file
+                                QstrFrame = myPacket.FrameCreationR(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, "G"c, "C"c) 'Saving file
                                 data = StringToByteArray(QstrFrame)
                                 myClient.GetStream.Write(data, 0, data.Length)
 
-                                egr = CType(DEV.IPTimeout, Integer)
+                                netTimeLeft = CType(DEV.IPTimeout, Integer)
                                 serBytes = CType(tempGr.grph_Width * tempGr.grph_Height / 2, Integer)
                                 grData = New Byte(serBytes) {}
                                 Array.Clear(grData, 0, grData.Length)
@@ -867,7 +867,7 @@ Q1DG:
                                 Do
 
                                     Thread.Sleep(200)
-                                    egr -= 200
+                                    netTimeLeft -= 200
                                     If myClient.GetStream.DataAvailable Then
                                         Array.Clear(grData, 0, grData.Length)
                                         myClient.GetStream.Read(grData, 0, grData.Length)
@@ -889,12 +889,12 @@ Q1DG:
                                         If Not myClient.GetStream.DataAvailable Then Exit Do
                                     Else
                                         ' Check for timeout
-                                        If egr < 0 Then
+                                        If netTimeLeft < 0 Then
                                             MsgBox("Reading Timeout")
                                             Throw New Exception
                                         Else
                                             Thread.Sleep(400)
-                                            egr -= 400
+                                            netTimeLeft -= 400
                                         End If
                                     End If
                                 Loop
@@ -917,18 +917,18 @@ Q1DG:
 
                     Case 1
                         If ComScen = "UGtD" Then
-                            Q1strFrame = t.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 8)
+                            Q1strFrame = myPacket.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 8)
                         Else
-                            Q1strFrame = t.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 7)
+                            Q1strFrame = myPacket.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 7)
                         End If
                         m_CommPort.Write(Q1strFrame)
                         Thread.Sleep(100)
 
                     Case 2
                         If ComScen = "UGtD" Then
-                            Q1strFrame = t.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 8)
+                            Q1strFrame = myPacket.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 8)
                         Else
-                            Q1strFrame = t.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 7)
+                            Q1strFrame = myPacket.FrameCreationS(DEV.Address, calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 7)
                         End If
                         m_CommPort.Write(Q1strFrame)
                         Thread.Sleep(100)
@@ -936,9 +936,9 @@ Q1DG:
                     Case 3
                         'Δημιουργία frame για Ethernet
                         If ComScen = "UGtD" Then
-                            Q1strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 8)
+                            Q1strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "s", actPriority, actTime, actCRC, 8)
                         Else
-                            Q1strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 7)
+                            Q1strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memoryType, "S", actPriority, actTime, actCRC, 7)
                         End If
                         'Αποστολή frame στο Socket
                         data = StringToByteArray(Q1strFrame)
@@ -961,9 +961,9 @@ Q1DG:
                     Case 3
                         '(Vote) Λήψη απάντησης απο Ethernet
                         If ComScen = "UGtD" Then
-                            Q2strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "s", MsgNo)
+                            Q2strFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "s", MsgNo)
                         Else
-                            Q2strFrame = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "S", MsgNo)
+                            Q2strFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memoryType, "S", MsgNo)
                         End If
                         data = StringToByteArray(Q2strFrame)
                         retries = 10
@@ -976,13 +976,13 @@ Q3F1:
                         'Αποστολή frame στο Socket                       
                         myClient.GetStream.Write(data, 0, data.Length)
                         'Χρόνος για απάντηση απο το Device.
-                        egr = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
+                        netTimeLeft = CType(DEV.IPTimeout, Integer) 'Metraei miliseconds
                         Array.Clear(rcvBuf, 0, rcvBuf.Length)
 
                         Do
 
                             Thread.Sleep(100)
-                            egr -= 100
+                            netTimeLeft -= 100
                             If myClient.GetStream.DataAvailable Then
                                 Thread.Sleep(100)
                                 myClient.GetStream.Read(rcvBuf, 0, rcvBuf.Length)
@@ -996,7 +996,7 @@ Q3F1:
 
                             Else
                                 'Check for timeout
-                                If egr < 0 Then
+                                If netTimeLeft < 0 Then
                                     If retriesForEthernet > 0 Then
                                         retriesForEthernet -= 1
                                         Array.Clear(rcvBuf, 0, rcvBuf.Length)
@@ -1078,7 +1078,7 @@ Q3F2:
                     Case 1
                         'Δημιουργία frame για activation 
                         'Ενεργοποίηση στο device περνώντας μήνυμα SA
-                        strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memT, "A", actPriority, actTime, actCRC, 0)
+                        strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memT, "A", actPriority, actTime, actCRC, 0)
                         m_CommPort.Write(strFrame)
                         Thread.Sleep(100)
 
@@ -1086,7 +1086,7 @@ Q3F2:
 
                     Case 3
                         'Δημιουργία frame για Ethernet
-                        strFrame = t.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memT, "A", actPriority, actTime, actCRC, 0)
+                        strFrame = myPacket.FrameCreationS(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), MsgNo, memT, "A", actPriority, actTime, actCRC, 0)
                         data = StringToByteArray(strFrame)
                         'Αποστολή frame στο Socket
                         myClient.GetStream.Write(data, 0, data.Length)
@@ -1098,16 +1098,16 @@ Q3F2:
 
 
             If ComScen = "U&A" Or ComScen = "SP" Then
-                q = ""
+                getActiveFrame = ""
                 Select Case type
 
                     Case 1
                         'Ανάγνωση απο COM1
                         tmpSTR = "" 'Καθάρισε τον buffer
 
-                        q = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memT, "A", 0)
-                        m_CommPort.Write(q)
-                        pksize = 10
+                        getActiveFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memT, "A", 0)
+                        m_CommPort.Write(getActiveFrame)
+                        idleReads = 10
                         Do
 
                             Try
@@ -1117,14 +1117,14 @@ Q3F2:
                             tmpChar = Chr(m_CommPort.InputStream(0))
 
                             If tmpChar = "" Or tmpChar = Nothing Then
-                                pksize = pksize - 1
-                                If pksize = 0 Then
+                                idleReads = idleReads - 1
+                                If idleReads = 0 Then
                                     Exit Do
                                 End If
                             ElseIf tmpChar = Chr(4) Then
                                 Exit Do
                             Else
-                                pksize = 10
+                                idleReads = 10
                                 tmpSTR = tmpSTR + tmpChar
                             End If
 
@@ -1139,8 +1139,8 @@ Q3F2:
 
                     Case 3
 
-                        q = t.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memT, "A", 0)
-                        data = StringToByteArray(q)
+                        getActiveFrame = myPacket.FrameCreationG(CType(DEV.Address, Short), calcTypecd(DEV.DeviceType), memT, "A", 0)
+                        data = StringToByteArray(getActiveFrame)
 
                         'Αποστολή frame στο Socket
                         myClient.GetStream.Write(data, 0, data.Length)
