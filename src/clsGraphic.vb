@@ -15,39 +15,38 @@
         Dim bitMapData As Bitmap = Nothing
         Select Case grph_Type
             Case 1
-                Dim dFull As Boolean = False
-                Dim noData As String
-                Dim p10 As Integer = 0
+                Dim inFraming As Boolean = False
+                Dim pixelData As String
+                Dim commandCharsLeft As Integer = 0
                 For i = 0 To grph_Data.Length - 1
                     ' Characters from Chr(1) or Chr(3) through Chr(2) or Chr(4) are left out of
                     ' the pixel data, and so are the markers themselves.
                     If grph_Data(i) = Chr(1) Or grph_Data(i) = Chr(3) Then
-                        dFull = True
+                        inFraming = True
                     End If
                     If grph_Data(i) = "W" Then
                         ' "W" and the eight characters after it are skipped.
-                        p10 = 9
+                        commandCharsLeft = 9
                     End If
-                    If p10 = 0 Then
-                        If dFull = False Then
+                    If commandCharsLeft = 0 Then
+                        If inFraming = False Then
                             ' Each hex digit gives four pixels, with the most significant bit on
                             ' the left. For example, "A" gives 1010.
                             Dim m As Integer = CInt("&H" & grph_Data(i))
                             Dim glyph As String = DecToBin(m, 4)
-                            noData &= glyph
+                            pixelData &= glyph
                         End If
                     Else
-                        p10 -= 1
+                        commandCharsLeft -= 1
                     End If
                     If grph_Data(i) = Chr(2) Or grph_Data(i) = Chr(4) Then
-                        dFull = False
+                        inFraming = False
                     End If
                 Next
                 Dim bm As Bitmap = Nothing
                 Try
                     bm = New Bitmap(grph_Width * zoom, grph_Height * zoom)
-                    Dim ttly, i As Integer
-                    Dim i2 As Integer = noData.Length
+                    Dim blockY, i As Integer
                     i = 0
                     Dim zoomCorrection As Int16 = 0
                     ' Above zoom 1, each source pixel fills a block of (zoom-1) by (zoom-1) and
@@ -58,19 +57,19 @@
                     End If
                     ' Short data is padded with "0" (background) only at zoom 1. At higher zoom,
                     ' running out of data stops the drawing.
-                    If noData.Length < bm.Height * bm.Width And zoom = 1 Then
-                        For cntr As Integer = noData.Length To bm.Height * bm.Width
-                            noData &= "0"
+                    If pixelData.Length < bm.Height * bm.Width And zoom = 1 Then
+                        For cntr As Integer = pixelData.Length To bm.Height * bm.Width
+                            pixelData &= "0"
                         Next
                     End If
-                    For ttly = 0 To bm.Height - 1 Step zoom
-                        For tlStrX = 0 To bm.Width - 1 Step zoom
-                            If noData(i) = "1" Then
+                    For blockY = 0 To bm.Height - 1 Step zoom
+                        For blockX = 0 To bm.Width - 1 Step zoom
+                            If pixelData(i) = "1" Then
                                 For Dy = 0 To (zoom - 1) - zoomCorrection
                                     For Dx = 0 To (zoom - 1) - zoomCorrection
                                         Try
                                             ' Pixels that fall outside the bitmap are ignored.
-                                            bm.SetPixel(tlStrX + Dx, ttly + Dy, frColor)
+                                            bm.SetPixel(blockX + Dx, blockY + Dy, frColor)
                                         Catch ex As Exception
 
                                         End Try
@@ -80,7 +79,7 @@
                                 For Dy = 0 To (zoom - 1) - zoomCorrection
                                     For Dx = 0 To (zoom - 1) - zoomCorrection
                                         Try
-                                            bm.SetPixel(tlStrX + Dx, ttly + Dy, bkColor)
+                                            bm.SetPixel(blockX + Dx, blockY + Dy, bkColor)
                                         Catch ex As Exception
 
                                         End Try
@@ -97,44 +96,43 @@
                     bitMapData = bm
                 End Try
             Case 2
-                Dim dFull As Boolean = False
-                Dim noData As String
-                Dim p10 As Integer = 0
+                Dim inFraming As Boolean = False
+                Dim pixelData As String
+                Dim commandCharsLeft As Integer = 0
                 For i = 0 To grph_Data.Length - 1
                     If grph_Data(i) = Chr(1) Or grph_Data(i) = Chr(3) Then
-                        dFull = True
+                        inFraming = True
                     End If
                     If grph_Data(i) = "W" Then
-                        p10 = 9
+                        commandCharsLeft = 9
                     End If
-                    If p10 = 0 Then
-                        If dFull = False Then
-                            noData &= grph_Data(i)
+                    If commandCharsLeft = 0 Then
+                        If inFraming = False Then
+                            pixelData &= grph_Data(i)
                         End If
                     Else
-                        p10 -= 1
+                        commandCharsLeft -= 1
                     End If
                     If grph_Data(i) = Chr(2) Or grph_Data(i) = Chr(4) Then
-                        dFull = False
+                        inFraming = False
                     End If
                 Next
                 Dim bm As Bitmap = Nothing
                 Try
                     bm = New Bitmap(grph_Width * zoom, grph_Height * zoom)
-                    Dim ttly, i As Integer
-                    Dim i2 As Integer = noData.Length
+                    Dim blockY, i As Integer
                     i = 0
                     Dim zoomCorrection As Int16 = 0
                     If zoom > 1 Then
                         zoomCorrection = 1
                     End If
-                    If noData.Length < bm.Height * bm.Width * 2 And zoom = 1 Then
-                        For cntr As Integer = noData.Length To bm.Height * bm.Width * 2
-                            noData &= "0"
+                    If pixelData.Length < bm.Height * bm.Width * 2 And zoom = 1 Then
+                        For cntr As Integer = pixelData.Length To bm.Height * bm.Width * 2
+                            pixelData &= "0"
                         Next
                     End If
-                    For ttly = 0 To bm.Height - 1 Step zoom
-                        For tlStrX = 0 To bm.Width - 1 Step zoom
+                    For blockY = 0 To bm.Height - 1 Step zoom
+                        For blockX = 0 To bm.Width - 1 Step zoom
                             For Dy = 0 To (zoom - 1) - zoomCorrection
                                 For Dx = 0 To (zoom - 1) - zoomCorrection
                                     Dim m As Integer
@@ -143,9 +141,9 @@
                                         ' Two hex digits give a grey level from 0 to 255, used for
                                         ' red, green and blue alike; "80" gives 128. If the pair
                                         ' is missing, that pixel is left unset.
-                                        m = CInt("&H" & noData(i) & noData(i + 1))
+                                        m = CInt("&H" & pixelData(i) & pixelData(i + 1))
                                         C = Color.FromArgb(255, m, m, m)
-                                        bm.SetPixel(tlStrX + Dx, ttly + Dy, C)
+                                        bm.SetPixel(blockX + Dx, blockY + Dy, C)
                                     Catch ex As Exception
 
                                     End Try
@@ -161,44 +159,43 @@
                     bitMapData = bm
                 End Try
             Case 3
-                Dim dFull As Boolean = False
-                Dim noData As String
-                Dim p10 As Integer = 0
+                Dim inFraming As Boolean = False
+                Dim pixelData As String
+                Dim commandCharsLeft As Integer = 0
                 For i = 0 To grph_Data.Length - 1
                     If grph_Data(i) = Chr(1) Or grph_Data(i) = Chr(3) Then
-                        dFull = True
+                        inFraming = True
                     End If
                     If grph_Data(i) = "W" Then
-                        p10 = 9
+                        commandCharsLeft = 9
                     End If
-                    If p10 = 0 Then
-                        If dFull = False Then
-                            noData &= grph_Data(i)
+                    If commandCharsLeft = 0 Then
+                        If inFraming = False Then
+                            pixelData &= grph_Data(i)
                         End If
                     Else
-                        p10 -= 1
+                        commandCharsLeft -= 1
                     End If
                     If grph_Data(i) = Chr(2) Or grph_Data(i) = Chr(4) Then
-                        dFull = False
+                        inFraming = False
                     End If
                 Next
                 Dim bm As Bitmap = Nothing
                 Try
                     bm = New Bitmap(grph_Width * zoom, grph_Height * zoom)
-                    Dim ttly, i As Integer
-                    Dim i2 As Integer = noData.Length
+                    Dim blockY, i As Integer
                     i = 0
                     Dim zoomCorrection As Int16 = 0
                     If zoom > 1 Then
                         zoomCorrection = 1
                     End If
-                    If noData.Length < bm.Height * bm.Width * 2 And zoom = 1 Then
-                        For cntr As Integer = noData.Length To bm.Height * bm.Width * 2
-                            noData &= "0"
+                    If pixelData.Length < bm.Height * bm.Width * 2 And zoom = 1 Then
+                        For cntr As Integer = pixelData.Length To bm.Height * bm.Width * 2
+                            pixelData &= "0"
                         Next
                     End If
-                    For ttly = 0 To bm.Height - 1 Step zoom
-                        For tlStrX = 0 To bm.Width - 1 Step zoom
+                    For blockY = 0 To bm.Height - 1 Step zoom
+                        For blockX = 0 To bm.Width - 1 Step zoom
                             For Dy = 0 To (zoom - 1) - zoomCorrection
                                 For Dx = 0 To (zoom - 1) - zoomCorrection
                                     Dim m As Integer
@@ -207,10 +204,10 @@
                                         ' The two hex digits index frmMBD.clrObjAr, and the pixel
                                         ' takes that button's BackColor. An index with no entry
                                         ' leaves the pixel unset.
-                                        m = CInt("&H" & noData(i) & noData(i + 1))
+                                        m = CInt("&H" & pixelData(i) & pixelData(i + 1))
                                         Dim cLight As ToolStripButton = frmMBD.clrObjAr(m)
                                         C = cLight.BackColor
-                                        bm.SetPixel(tlStrX + Dx, ttly + Dy, C)
+                                        bm.SetPixel(blockX + Dx, blockY + Dy, C)
                                     Catch ex As Exception
 
                                     End Try
