@@ -161,123 +161,123 @@ Public Class AeroForm
 
     Private Sub pb1_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb1.MouseClick
         ' Clears the highlight on every label before marking this one.
-        convertToDimGray()
+        clearLabelHighlight()
         lbl1.BackColor = Color.Blue
         selectedPB = 1
     End Sub
 
     Private Sub pb2_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb2.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl2.BackColor = Color.Blue
         selectedPB = 2
     End Sub
 
     Private Sub pb3_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb3.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl3.BackColor = Color.Blue
         selectedPB = 3
     End Sub
 
     Private Sub pb4_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb4.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl4.BackColor = Color.Blue
         selectedPB = 4
     End Sub
 
     Private Sub pb5_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb5.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl5.BackColor = Color.Blue
         selectedPB = 5
     End Sub
 
     Private Sub pb6_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb6.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl6.BackColor = Color.Blue
         selectedPB = 6
     End Sub
 
     Private Sub pb7_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb7.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl7.BackColor = Color.Blue
         selectedPB = 7
     End Sub
 
     Private Sub pb8_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb8.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl8.BackColor = Color.Blue
         selectedPB = 8
     End Sub
 
     Private Sub pb9_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb9.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl9.BackColor = Color.Blue
         selectedPB = 9
     End Sub
 
     Private Sub pb10_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb10.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl10.BackColor = Color.Blue
         selectedPB = 10
     End Sub
     Private Sub pb11_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb11.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl11.BackColor = Color.Blue
         selectedPB = 11
     End Sub
 
 
     Private Sub pb12_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb12.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl12.BackColor = Color.Blue
         selectedPB = 12
     End Sub
     Private Sub pb13_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb13.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl13.BackColor = Color.Blue
         selectedPB = 13
     End Sub
     Private Sub pb14_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb14.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl14.BackColor = Color.Blue
         selectedPB = 14
     End Sub
 
     Private Sub pb15_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb15.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl15.BackColor = Color.Blue
         selectedPB = 15
     End Sub
 
     Private Sub pb16_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb16.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl16.BackColor = Color.Blue
         selectedPB = 16
     End Sub
 
     Private Sub pb17_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb17.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl17.BackColor = Color.Blue
         selectedPB = 17
     End Sub
     Private Sub pb18_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb18.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl18.BackColor = Color.Blue
         selectedPB = 18
     End Sub
 
     Private Sub pb19_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb19.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl19.BackColor = Color.Blue
         selectedPB = 19
     End Sub
 
     Private Sub pb20_MouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles pb20.MouseClick
-        convertToDimGray()
+        clearLabelHighlight()
         lbl20.BackColor = Color.Blue
         selectedPB = 20
     End Sub
 
-    Private Sub convertToDimGray()
+    Private Sub clearLabelHighlight()
         lbl1.BackColor = Color.Black
         lbl2.BackColor = Color.Black
         lbl3.BackColor = Color.Black

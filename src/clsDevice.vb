@@ -257,7 +257,7 @@ Public Class clsDevice
     End Function
 
     'Read blocks by blocks
-    Public Function readFileFromDevice_BolckByBolck(pathAndFilename As String, Optional command As String = "Rn", Optional EndingFlag As String = "WnFFFF") As String
+    Public Function readFileFromDevice_BlockByBlock(pathAndFilename As String, Optional command As String = "Rn", Optional EndingFlag As String = "WnFFFF") As String
 
         Dim blockNum As Long
         Dim Collection As ArrayList

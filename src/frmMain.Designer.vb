@@ -45,7 +45,7 @@ Partial Class frmMain
         Me.ToolStripComboBoxCommunicationType = New System.Windows.Forms.ToolStripComboBox()
         Me.ToolStripTextBoxCommunicationSettings = New System.Windows.Forms.ToolStripTextBox()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButtonSettings = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButtonGraphicLibrary = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
@@ -185,7 +185,7 @@ Partial Class frmMain
         Me.ToolStrip1.BackColor = System.Drawing.Color.SteelBlue
         Me.ToolStrip1.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(32, 32)
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonExit, Me.ToolStripSeparator1, Me.ToolStripComboBoxCommunicationType, Me.ToolStripTextBoxCommunicationSettings, Me.ToolStripSeparator2, Me.ToolStripButton1, Me.ToolStripSeparator3, Me.ToolStripButtonGraphicLibrary, Me.ToolStripSeparator4, Me.ToolStripButtonUpload, Me.ToolStripProgressBar})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonExit, Me.ToolStripSeparator1, Me.ToolStripComboBoxCommunicationType, Me.ToolStripTextBoxCommunicationSettings, Me.ToolStripSeparator2, Me.ToolStripButtonSettings, Me.ToolStripSeparator3, Me.ToolStripButtonGraphicLibrary, Me.ToolStripSeparator4, Me.ToolStripButtonUpload, Me.ToolStripProgressBar})
         Me.ToolStrip1.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
@@ -226,16 +226,16 @@ Partial Class frmMain
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
         Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 59)
         '
-        'ToolStripButton1
+        'ToolStripButtonSettings
         '
-        Me.ToolStripButton1.Font = New System.Drawing.Font("Segoe UI", 11.0!, System.Drawing.FontStyle.Bold)
-        Me.ToolStripButton1.ForeColor = System.Drawing.Color.White
-        Me.ToolStripButton1.Image = CType(resources.GetObject("ToolStripButton1.Image"), System.Drawing.Image)
-        Me.ToolStripButton1.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripButton1.Name = "ToolStripButton1"
-        Me.ToolStripButton1.Size = New System.Drawing.Size(70, 56)
-        Me.ToolStripButton1.Text = "Settings"
-        Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.ToolStripButtonSettings.Font = New System.Drawing.Font("Segoe UI", 11.0!, System.Drawing.FontStyle.Bold)
+        Me.ToolStripButtonSettings.ForeColor = System.Drawing.Color.White
+        Me.ToolStripButtonSettings.Image = CType(resources.GetObject("ToolStripButtonSettings.Image"), System.Drawing.Image)
+        Me.ToolStripButtonSettings.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripButtonSettings.Name = "ToolStripButtonSettings"
+        Me.ToolStripButtonSettings.Size = New System.Drawing.Size(70, 56)
+        Me.ToolStripButtonSettings.Text = "Settings"
+        Me.ToolStripButtonSettings.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         '
         'ToolStripSeparator3
         '
@@ -414,7 +414,7 @@ Partial Class frmMain
     Friend WithEvents btnDelete As System.Windows.Forms.Button
     Friend WithEvents btnMoveDown As System.Windows.Forms.Button
     Friend WithEvents btnMoveUp As System.Windows.Forms.Button
-    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonSettings As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents btnEdit As System.Windows.Forms.Button
     Friend WithEvents Display As System.Windows.Forms.DataGridViewCheckBoxColumn

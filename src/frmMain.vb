@@ -1105,7 +1105,7 @@ Public Class frmMain
     End Sub
 
 
-    Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
+    Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonSettings.Click
         Dim formSet As New frmSettings
         ' The main form stays disabled while the settings dialog is open.
         Me.Enabled = False

@@ -23,14 +23,14 @@ Partial Class frmSettings
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.btnSetBrightness = New System.Windows.Forms.Button()
-        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.GroupBoxAutomatic = New System.Windows.Forms.GroupBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.TrackBarAutoMaxLevel = New System.Windows.Forms.TrackBar()
         Me.TrackBarAutoMinLevel = New System.Windows.Forms.TrackBar()
         Me.RadioButtonAutomatic = New System.Windows.Forms.RadioButton()
         Me.RadioButtonManual = New System.Windows.Forms.RadioButton()
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.GroupBoxManual = New System.Windows.Forms.GroupBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.TrackBarManualBrightnessLevel = New System.Windows.Forms.TrackBar()
         Me.btnSetTime = New System.Windows.Forms.Button()
@@ -38,10 +38,10 @@ Partial Class frmSettings
         Me.btnClose = New System.Windows.Forms.Button()
         Me.lblTime = New System.Windows.Forms.Label()
         Me.lblDate = New System.Windows.Forms.Label()
-        Me.GroupBox2.SuspendLayout()
+        Me.GroupBoxAutomatic.SuspendLayout()
         CType(Me.TrackBarAutoMaxLevel, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.TrackBarAutoMinLevel, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.GroupBox1.SuspendLayout()
+        Me.GroupBoxManual.SuspendLayout()
         CType(Me.TrackBarManualBrightnessLevel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -59,20 +59,20 @@ Partial Class frmSettings
         Me.btnSetBrightness.Text = "Set Brightness"
         Me.btnSetBrightness.UseVisualStyleBackColor = False
         '
-        'GroupBox2
+        'GroupBoxAutomatic
         '
-        Me.GroupBox2.Controls.Add(Me.Label2)
-        Me.GroupBox2.Controls.Add(Me.Label1)
-        Me.GroupBox2.Controls.Add(Me.TrackBarAutoMaxLevel)
-        Me.GroupBox2.Controls.Add(Me.TrackBarAutoMinLevel)
-        Me.GroupBox2.Enabled = False
-        Me.GroupBox2.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!)
-        Me.GroupBox2.ForeColor = System.Drawing.Color.White
-        Me.GroupBox2.Location = New System.Drawing.Point(103, 31)
-        Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(139, 316)
-        Me.GroupBox2.TabIndex = 14
-        Me.GroupBox2.TabStop = False
+        Me.GroupBoxAutomatic.Controls.Add(Me.Label2)
+        Me.GroupBoxAutomatic.Controls.Add(Me.Label1)
+        Me.GroupBoxAutomatic.Controls.Add(Me.TrackBarAutoMaxLevel)
+        Me.GroupBoxAutomatic.Controls.Add(Me.TrackBarAutoMinLevel)
+        Me.GroupBoxAutomatic.Enabled = False
+        Me.GroupBoxAutomatic.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!)
+        Me.GroupBoxAutomatic.ForeColor = System.Drawing.Color.White
+        Me.GroupBoxAutomatic.Location = New System.Drawing.Point(103, 31)
+        Me.GroupBoxAutomatic.Name = "GroupBoxAutomatic"
+        Me.GroupBoxAutomatic.Size = New System.Drawing.Size(139, 316)
+        Me.GroupBoxAutomatic.TabIndex = 14
+        Me.GroupBoxAutomatic.TabStop = False
         '
         'Label2
         '
@@ -148,18 +148,18 @@ Partial Class frmSettings
         Me.RadioButtonManual.Text = "Manual"
         Me.RadioButtonManual.UseVisualStyleBackColor = True
         '
-        'GroupBox1
+        'GroupBoxManual
         '
-        Me.GroupBox1.Controls.Add(Me.Label4)
-        Me.GroupBox1.Controls.Add(Me.TrackBarManualBrightnessLevel)
-        Me.GroupBox1.Enabled = False
-        Me.GroupBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!)
-        Me.GroupBox1.ForeColor = System.Drawing.Color.White
-        Me.GroupBox1.Location = New System.Drawing.Point(27, 31)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(58, 316)
-        Me.GroupBox1.TabIndex = 11
-        Me.GroupBox1.TabStop = False
+        Me.GroupBoxManual.Controls.Add(Me.Label4)
+        Me.GroupBoxManual.Controls.Add(Me.TrackBarManualBrightnessLevel)
+        Me.GroupBoxManual.Enabled = False
+        Me.GroupBoxManual.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!)
+        Me.GroupBoxManual.ForeColor = System.Drawing.Color.White
+        Me.GroupBoxManual.Location = New System.Drawing.Point(27, 31)
+        Me.GroupBoxManual.Name = "GroupBoxManual"
+        Me.GroupBoxManual.Size = New System.Drawing.Size(58, 316)
+        Me.GroupBoxManual.TabIndex = 11
+        Me.GroupBoxManual.TabStop = False
         '
         'Label4
         '
@@ -261,34 +261,34 @@ Partial Class frmSettings
         Me.Controls.Add(Me.btnSetDate)
         Me.Controls.Add(Me.btnSetTime)
         Me.Controls.Add(Me.btnSetBrightness)
-        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBoxAutomatic)
         Me.Controls.Add(Me.RadioButtonAutomatic)
         Me.Controls.Add(Me.RadioButtonManual)
-        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.GroupBoxManual)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.Name = "frmSettings"
         Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Settings"
-        Me.GroupBox2.ResumeLayout(False)
-        Me.GroupBox2.PerformLayout()
+        Me.GroupBoxAutomatic.ResumeLayout(False)
+        Me.GroupBoxAutomatic.PerformLayout()
         CType(Me.TrackBarAutoMaxLevel, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.TrackBarAutoMinLevel, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.GroupBox1.ResumeLayout(False)
-        Me.GroupBox1.PerformLayout()
+        Me.GroupBoxManual.ResumeLayout(False)
+        Me.GroupBoxManual.PerformLayout()
         CType(Me.TrackBarManualBrightnessLevel, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub
     Friend WithEvents btnSetBrightness As System.Windows.Forms.Button
-    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBoxAutomatic As System.Windows.Forms.GroupBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents TrackBarAutoMaxLevel As System.Windows.Forms.TrackBar
     Friend WithEvents TrackBarAutoMinLevel As System.Windows.Forms.TrackBar
     Friend WithEvents RadioButtonAutomatic As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButtonManual As System.Windows.Forms.RadioButton
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBoxManual As System.Windows.Forms.GroupBox
     Friend WithEvents TrackBarManualBrightnessLevel As System.Windows.Forms.TrackBar
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents btnSetTime As System.Windows.Forms.Button

@@ -6,17 +6,17 @@ Public Class frmSettings
     ''' Only the group for the checked mode can be edited; the designer starts both groups disabled.
     ''' </summary>
     Private Sub RadioButtonManual_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButtonManual.CheckedChanged
-        GroupBox1.Enabled = RadioButtonManual.Checked
+        GroupBoxManual.Enabled = RadioButtonManual.Checked
     End Sub
 
     Private Sub RadioButtonAutomatic_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButtonAutomatic.CheckedChanged
-        GroupBox2.Enabled = RadioButtonAutomatic.Checked
+        GroupBoxAutomatic.Enabled = RadioButtonAutomatic.Checked
     End Sub
 
 #End Region
 
 #Region " SETTINGS FORM LOAD"
-    Private Sub frmBrightness_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSettings_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '----------------------------------------------------------------------
         'LOADS FROM THE MAIN FORM'S ACTIVE DEVICE
         '----------------------------------------------------------------------
@@ -73,7 +73,7 @@ Public Class frmSettings
         Try
             ' Errors while reading the sign close the link and are swallowed, so the form still
             ' opens with Manual checked and the designer's trackbar values.
-            Call btnRefresh_Click(sender, e)
+            Call readDeviceSettings()
         Catch ex As Exception
             frmMain.myDEVICE.disconnectDevice_Func()
         End Try
@@ -144,9 +144,9 @@ Public Class frmSettings
 #Region " REFRESH"
 
     ''' <summary>
-    ''' Has no Handles clause; the form load calls it directly.
+    ''' Reads the display's brightness level and mode, and its automatic limits, into the form.
     ''' </summary>
-    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub readDeviceSettings()
         Dim mySavAddress As String = frmMain.myDEVICE.Address
         frmMain.myDEVICE.Address = frmMain.myDEVICE.convHex(Hex(CInt("&H" + frmMain.myDEVICE.Address)), 2)
         Dim cmdBrightnessLevel As String = Chr(1) + "Z" + frmMain.myDEVICE.Address + Chr(2) + "F%" + Chr(4)

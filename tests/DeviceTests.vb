@@ -12,7 +12,7 @@ Public Class DeviceTests
     ''' <summary>Opens the Settings dialog, which reads the display, and closes it.</summary>
     Private Shared Sub OpenAndCloseSettings(main As frmMain)
         UI.WhenShown(Of frmSettings)(Sub(settings) settings.btnClose.PerformClick())
-        main.ToolStripButton1.PerformClick()
+        main.ToolStripButtonSettings.PerformClick()
     End Sub
 
     ''' <summary>Listens on a free port of 127.0.0.1, hands each connection to answer and returns the port.</summary>
@@ -72,7 +72,7 @@ Public Class DeviceTests
                                                                            work(settings)
                                                                            settings.btnClose.PerformClick()
                                                                        End Sub)
-                                          main.ToolStripButton1.PerformClick()
+                                          main.ToolStripButtonSettings.PerformClick()
                                       End Sub
                    openSettings(Sub(settings)
                                     settings.TrackBarManualBrightnessLevel.Value = 12
