@@ -17,9 +17,8 @@ Public Class clsCommand
     ''' </summary>
     Public Function cmdWrite() As ArrayList
         Dim cmdArrayList As ArrayList
-        Dim recl As Double
-        Dim tempText As String
-        Dim recordLen As String
+        Dim fullBlocks As Double
+        Dim blockText As String
         Try
             cmdArrayList = New ArrayList()
             cmdArrayList.Clear()
@@ -31,26 +30,26 @@ Public Class clsCommand
                         ' Full blocks before the last: 450 chars gives Floor(449 / 200) = 2 full
                         ' blocks, then a 50-char tail. An empty field gives -1 and is sent as one
                         ' block.
-                        recl = CDbl(Decimal.Floor((lengthCount - 1) / 200))
-                        If recl <= 0 Then
-                            recl = 0
-                            BlockNumber = CInt(recl)
+                        fullBlocks = CDbl(Decimal.Floor((lengthCount - 1) / 200))
+                        If fullBlocks <= 0 Then
+                            fullBlocks = 0
+                            BlockNumber = CInt(fullBlocks)
                             ' Up to 200 chars go out as a single command with block 0000.
                             cmdArrayList.Add("W" & FileType & MemoryType & convHex(Hex(FileNumber), 2) & convHex(Hex(BlockNumber), 4) & DataField)
-                        ElseIf recl > 0 Then
+                        ElseIf fullBlocks > 0 Then
                             BlockNumber = 0
-                            While BlockNumber <= recl - 1
-                                tempText = DataField.Substring(200 * BlockNumber, 200)
+                            While BlockNumber <= fullBlocks - 1
+                                blockText = DataField.Substring(200 * BlockNumber, 200)
                                 ' Block numbers in the command start at 1, while BlockNumber
                                 ' counts from 0.
-                                cmdArrayList.Add("W" & FileType & MemoryType & convHex(Hex(FileNumber), 2) & convHex(Hex(BlockNumber + 1), 4) & tempText)
+                                cmdArrayList.Add("W" & FileType & MemoryType & convHex(Hex(FileNumber), 2) & convHex(Hex(BlockNumber + 1), 4) & blockText)
                                 BlockNumber += 1
                             End While
                             ' The tail is always 1 to 200 chars; exactly 400 chars gives one full
                             ' block plus a 200-char tail. Hex(65535) is FFFF and marks the last
                             ' block.
-                            tempText = DataField.Substring(200 * recl)
-                            cmdArrayList.Add("W" & FileType & MemoryType & convHex(Hex(FileNumber), 2) & Hex(65535) & tempText)
+                            blockText = DataField.Substring(200 * fullBlocks)
+                            cmdArrayList.Add("W" & FileType & MemoryType & convHex(Hex(FileNumber), 2) & Hex(65535) & blockText)
                         Else
                             MsgBox("Negative Message Number!", MsgBoxStyle.Critical, "Error Code:C0001x0")
                         End If
@@ -64,20 +63,20 @@ Public Class clsCommand
                 lengthCount = DataField.Length
                 ' Same splitting with 400-char blocks. The file path and a space replace memory
                 ' type and file number, and no range checks apply.
-                recl = CDbl(Decimal.Floor((lengthCount - 1) / 400))
-                If recl <= 0 Then
-                    recl = 0
-                    BlockNumber = CInt(recl)
+                fullBlocks = CDbl(Decimal.Floor((lengthCount - 1) / 400))
+                If fullBlocks <= 0 Then
+                    fullBlocks = 0
+                    BlockNumber = CInt(fullBlocks)
                     cmdArrayList.Add("W" & FileType & filePath & " " & convHex(Hex(BlockNumber), 4) & DataField)
-                ElseIf recl > 0 Then
+                ElseIf fullBlocks > 0 Then
                     BlockNumber = 0
-                    While BlockNumber <= recl - 1
-                        recordLen = DataField.Substring(400 * BlockNumber, 400)
-                        cmdArrayList.Add("W" & FileType & filePath & " " & convHex(Hex(BlockNumber + 1), 4) & recordLen)
+                    While BlockNumber <= fullBlocks - 1
+                        blockText = DataField.Substring(400 * BlockNumber, 400)
+                        cmdArrayList.Add("W" & FileType & filePath & " " & convHex(Hex(BlockNumber + 1), 4) & blockText)
                         BlockNumber += 1
                     End While
-                    recordLen = DataField.Substring(400 * recl)
-                    cmdArrayList.Add("W" & FileType & filePath & " " & Hex(65535) & recordLen)
+                    blockText = DataField.Substring(400 * fullBlocks)
+                    cmdArrayList.Add("W" & FileType & filePath & " " & Hex(65535) & blockText)
                 End If
             Else
                 MsgBox("Wrong File Type!", MsgBoxStyle.Critical, "Error Code:C0008x0")

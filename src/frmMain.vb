@@ -625,13 +625,13 @@ Public Class frmMain
         'Maximum number of characters is 8180. 
         'The program will show error message if remaining number of chars is less than zero.
 
-        Dim Numb_I As Integer
+        Dim msgIndex As Integer
 
 
         'set up variables in the beginning
         scenarioNewLine = ""
         Dim temp_Display As String = ""
-        Numb_I = 0
+        msgIndex = 0
 
         'one standard first step of every message (when it is not scrolling)
         FrmSize = "[f51,99,^SIZE^,3,1,A"
@@ -647,15 +647,15 @@ Public Class frmMain
 
         Dim tempLineBreak As String
 
-        Dim tempMsg As clsMessage = msgCollection(Numb_I)
+        Dim tempMsg As clsMessage = msgCollection(msgIndex)
         ' Only the first message's duration is refreshed from the grid. The others use the value
         ' stored in their clsMessage.
-        tempMsg.cls_Duration = DataGridViewMessages.Rows(Numb_I).Cells("Duration").Value
+        tempMsg.cls_Duration = DataGridViewMessages.Rows(msgIndex).Cells("Duration").Value
 
         Dim splitText() As String
         Dim lFont() As String
         Dim lForceScroll() As Boolean
-        Dim gLine() As String
+        Dim lineHeight() As String
         Dim totalHeight As Integer
         Dim sCaret, vCaret As Integer
 
@@ -705,7 +705,7 @@ Public Class frmMain
 
                         ReDim lForceScroll(splitText.Length - 1)
                         ReDim lFont(splitText.Length - 1)
-                        ReDim gLine(splitText.Length - 1)
+                        ReDim lineHeight(splitText.Length - 1)
 
                         totalHeight = 0
 
@@ -716,15 +716,15 @@ Public Class frmMain
                             ' A "[fo0]" line is 8 high and any other non-empty font is 16 high. A
                             ' line with an empty font gets no height value.
                             If lFont(sCaret) = "[fo0]" Then
-                                gLine(sCaret) = "8"
+                                lineHeight(sCaret) = "8"
 
                             ElseIf lFont(sCaret) <> "" Then
 
-                                gLine(sCaret) = "16"
+                                lineHeight(sCaret) = "16"
 
                             End If
 
-                            totalHeight = totalHeight + gLine(sCaret)
+                            totalHeight = totalHeight + lineHeight(sCaret)
 
                             lForceScroll(sCaret) = tempMsg.cls_4LforceScroll(sCaret)
                         Next
@@ -763,7 +763,7 @@ Public Class frmMain
                                     scenarioNewLine = scenarioNewLine & splitText(vCaret) & "]"
                                 End If
 
-                                totalHeight = totalHeight + gLine(vCaret)
+                                totalHeight = totalHeight + lineHeight(vCaret)
                             End If
                         Next
                     Case Is = "Graphic"
@@ -860,15 +860,15 @@ Public Class frmMain
                 tempLineBreak = "]"
 
                 '--------this is what was splitting-------- (no [np], even though temp < items-1)
-                If (DataGridViewMessages.Rows.Count > (Numb_I + 1)) Then
+                If (DataGridViewMessages.Rows.Count > (msgIndex + 1)) Then
                     scenarioNewLine = scenarioNewLine & "[np]"
                 End If
 
             End If
             'increase the counter
-            Numb_I = Numb_I + 1
+            msgIndex = msgIndex + 1
 
-            tempMsg = msgCollection(Numb_I)
+            tempMsg = msgCollection(msgIndex)
 
         Loop
         If scenarioNewLine.IndexOf("[np]") > -1 Then
